@@ -215,7 +215,7 @@ Public Class SatWizard
             Dim de As DictionaryEntry
             ' If several keys match, the last one wins. If none match, the gateway label is set to
             ' an empty string.
-            For Each de In device.radio.SATgateways()
+            For Each de In device.radio.SATgateways
                 If SavedValue = Convert.ToInt32(de.Key) Then
                     gatewayValue = CStr(de.Value)
                 End If

@@ -151,12 +151,10 @@ Public Class bhCom
             .StopBits = IO.Ports.StopBits.One
             .DtrEnable = True
             .Handshake = IO.Ports.Handshake.None
-            ' DataReceived can fire as soon as one byte is waiting, so OnComm must cope with
-            ' partial lines.
-            .ReceivedBytesThreshold = 1
+            ' ReceivedBytesThreshold stays at its default of 1 (Mono cannot set it): DataReceived
+            ' can fire as soon as one byte is waiting, so OnComm must cope with partial lines.
             .ReadBufferSize = 1024
             .WriteBufferSize = 512
-            .ParityReplace = Asc("?")
             .RtsEnable = False
         End With
 

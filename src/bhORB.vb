@@ -129,13 +129,12 @@ Public Class bhOrb
             .StopBits = System.IO.Ports.StopBits.One
             .DtrEnable = True
             .Handshake = System.IO.Ports.Handshake.None
-            .ReceivedBytesThreshold = 1
             ' Ties the driver read buffer to the same 1024 bytes as qQueue and the DataReceived
             ' buffer.
             .ReadBufferSize = ORB_SERIAL_QUEUE_SIZE
             .WriteBufferSize = 512
-            ' Bytes with a parity error are replaced by 63, the ASCII '?'.
-            .ParityReplace = CType(63, Byte)
+            ' ReceivedBytesThreshold and ParityReplace stay at their defaults, 1 and 63 (the ASCII
+            ' '?' that replaces a byte with a parity error); Mono cannot set them.
             .RtsEnable = False
         End With
         For Each strResponse As String In strResponseQueue
@@ -398,6 +397,10 @@ Public Class bhOrb
             orbPort.BaudRate = value
         End Set
     End Property
+
+    Public Enum HeaderStyles As Byte
+        auto
+    End Enum
 
     Property headerStyle() As Byte
         Get

@@ -426,7 +426,7 @@ Public Class bhUnitICP
         For Each thisByte In qq
             buf = buf & Chr(thisByte)
         Next
-        configTool.bhOrbPort(2, 1, True) = buf
+        configTool.bhOrbPort.output(2, 1, True) = buf
     End Sub
     Public Sub doLnkTx(ByVal qq() As Byte)
         Dim thisByte As Byte
@@ -435,7 +435,7 @@ Public Class bhUnitICP
         For Each thisByte In qq
             buf = buf & Chr(thisByte)
         Next
-        configTool.bhOrbPort(2, 1, True) = buf
+        configTool.bhOrbPort.output(2, 1, True) = buf
 
     End Sub
 

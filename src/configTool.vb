@@ -300,7 +300,7 @@ Public Class configTool
                     globals.sPort = 0
                 End If
             ElseIf globals.sPort >= 1000 Then
-                globals.bhUSBPort = New usbxpress
+                globals.bhUSBPort = New bhUSB
             Else
                 globals.sPort = 0
             End If
@@ -434,7 +434,7 @@ Public Class configTool
         led_rx.BackColor = Color.Black
     End Sub
     Public Sub sendToOrbPort(ByVal str As String, Optional ByVal retries As Byte = 1, Optional ByVal Delay As Single = 1.0, Optional ByVal bWaitforResponse As Boolean = True)
-        bhOrbPort.sendCommand(str, retries, Delay, bWaitforResponse)
+        bhOrbPort.output(retries, Delay, bWaitforResponse) = str
     End Sub
     ''' <summary>
     ''' bIsReceiving stops a second raise of this event from draining the queue while a drain is

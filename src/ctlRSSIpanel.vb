@@ -139,7 +139,7 @@ Public Class ctlRSSIpanel
             ' Signal strength
             ' Update barRSSI.Width
             barRSSI.Width = ((Val(signalStrength) - Val(device.radio.RSSImin)) / (Val(device.radio.RSSImax) - Val(device.radio.RSSImin))) * 0.9 * Val(plcRSSI.Width)
-            barRSSI.BackColor = device.radio.sigStrGrad(Val(device.radio.RSSI))
+            barRSSI.BackColor = device.radio.RSSIcolor(Val(device.radio.RSSI))
 
             txtTestPacketStatus.Text = "There are " & device.icp.icpOrbStatus.queued_ob_msgs & " inbound and " & device.icp.icpOrbStatus.queued_ib_msgs & " outbound transmissions queued."
         Else
@@ -152,7 +152,7 @@ Public Class ctlRSSIpanel
                 Case "AER", "SAT", "GSM", "ORB"
                     ' Update barRSSI.Width
                     barRSSI.Width = ((Val(device.radio.RSSI) - Val(device.radio.RSSImin)) / (Val(device.radio.RSSImax) - Val(device.radio.RSSImin))) * 0.9 * Val(plcRSSI.Width)
-                    barRSSI.BackColor = device.radio.sigStrGrad(Val(device.radio.RSSI))
+                    barRSSI.BackColor = device.radio.RSSIcolor(Val(device.radio.RSSI))
             End Select
 
             ' Radio specific
@@ -179,7 +179,7 @@ Public Class ctlRSSIpanel
                 ' types always meets that Load condition, so signalLED is set here.
                 If device.unitType.Contains("RM401") Or device.unitType.Contains("RM3011") Or device.unitType.Contains("RM3012") Then
                     signalLED.Text = device.radio.RSSI & " dB"
-                    signalLED.BackColor = device.radio.sigStrGrad(Val(device.radio.RSSI))
+                    signalLED.BackColor = device.radio.RSSIcolor(Val(device.radio.RSSI))
                 Else
                     lnkChangeCommsSettings.Visible = False
                 End If
@@ -217,7 +217,7 @@ Public Class ctlRSSIpanel
         signalLED.Text = sTmp
 
         ' The LED color uses the stored RSSI value, not the dB text just written.
-        signalLED.BackColor = device.radio.sigStrGrad(Val(device.radio.RSSI))
+        signalLED.BackColor = device.radio.RSSIcolor(Val(device.radio.RSSI))
     End Sub
 
     Private Function CheckSignalStatus_helper() As Boolean
@@ -400,7 +400,7 @@ Public Class ctlRSSIpanel
                     txtTestPacketStatus.Text = "Starting test packet transmission ..."
 
                     '' update testStatus variable
-                    device.radio.testStatus() = txtTestPacketStatus.Text
+                    device.radio.testStatus = txtTestPacketStatus.Text
 
                     seqer = 6
 
@@ -465,7 +465,7 @@ Public Class ctlRSSIpanel
                 ' Applies to all
                 If Now() > pktSendTime Then
                     txtTestPacketStatus.Text = "Test packet has yet to transmit. Unit will continue to try for up to 3 hours."
-                    device.radio.testStatus() = txtTestPacketStatus.Text
+                    device.radio.testStatus = txtTestPacketStatus.Text
                     seqer = 7
                 End If
 

@@ -124,7 +124,7 @@ Public Class ctlUnitConfiguration
             Case common_global_variables.BUOY_TYPE.OrbcommOrb
                 evenodd = Not evenodd
 
-                rv = device.icp.get_CommunicationsCommandOrbcomm(&H10, 0, 0, 1, 1)
+                rv = device.icp.CommunicationsCommandOrbcomm(&H10, 0, 0, 1, 1)
                 populate()
         End Select
 

@@ -19,14 +19,14 @@ Public Class frm_AMR6_ChannelConfig
         configTool.myctlRSSIpanel.tmrAutoUpdate.Enabled = False
 
 
-        currentRead = device.AMRChannels.Item(0).CurrentRead
+        currentRead = device.AMRChannels(0).CurrentRead
         ' Pads to six digits so Populate can give one digit to each spinner, e.g. 1234 becomes
         ' "001234".
         strAccRead = currentRead.ToString("000000")
-        EngUnitsPerPulse = device.AMRChannels.Item(0).EngUnitsPerPulse
-        readIndex = device.AMRChannels.Item(0).FirstIndexToRead
-        meterFactor = device.AMRChannels.Item(0).MeterFactor
-        X1 = device.AMRChannels.Item(0).X1
+        EngUnitsPerPulse = device.AMRChannels(0).EngUnitsPerPulse
+        readIndex = device.AMRChannels(0).FirstIndexToRead
+        meterFactor = device.AMRChannels(0).MeterFactor
+        X1 = device.AMRChannels(0).X1
         'Temporarily disable events on the Numeric uppers
         Try
             ' Populate sets the spinners, so CheckFieldsValid must not run then; the handlers are

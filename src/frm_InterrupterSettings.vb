@@ -337,29 +337,29 @@ Public Class frm_InterrupterSettings
         tmrUpdateValues.Enabled = True
     End Sub
     Sub requestInterruptionParameters()
-        rv = device.icp.get_ConfigurationStellar(200, 5, 1, 1.0F)
+        rv = device.icp.ConfigurationStellar(200, 5, 1, 1.0F)
         ' While edits are pending, only the status (offset 5) is re-requested, so the other fields
         ' are not refreshed under the user.
         If Not bChanged Then
-            rv = device.icp.get_ConfigurationStellar(200, 100, 1, 1.0F)
-            rv = device.icp.get_ConfigurationStellar(200, 4, 1, 1.0F)
-            rv = device.icp.get_ConfigurationStellar(200, 40, 1, 1.0F)
-            rv = device.icp.get_ConfigurationStellar(200, 19, 1, 1.0F)
-            rv = device.icp.get_ConfigurationStellar(200, 20, 1, 1.0F)
-            rv = device.icp.get_ConfigurationStellar(200, 18, 1, 1.0F)
-            rv = device.icp.get_ConfigurationStellar(200, 25, 1, 1.0F)
-            rv = device.icp.get_ConfigurationStellar(200, 36, 1, 1.0F)
+            rv = device.icp.ConfigurationStellar(200, 100, 1, 1.0F)
+            rv = device.icp.ConfigurationStellar(200, 4, 1, 1.0F)
+            rv = device.icp.ConfigurationStellar(200, 40, 1, 1.0F)
+            rv = device.icp.ConfigurationStellar(200, 19, 1, 1.0F)
+            rv = device.icp.ConfigurationStellar(200, 20, 1, 1.0F)
+            rv = device.icp.ConfigurationStellar(200, 18, 1, 1.0F)
+            rv = device.icp.ConfigurationStellar(200, 25, 1, 1.0F)
+            rv = device.icp.ConfigurationStellar(200, 36, 1, 1.0F)
         End If
     End Sub
     Sub requestInstantOffParameters()
-        rv = device.icp.get_ConfigurationStellar(200, 21, 1, 1.0F)
-        rv = device.icp.get_ConfigurationStellar(200, 24, 1, 1.0F)
-        rv = device.icp.get_ConfigurationStellar(200, 22, 1, 1.0F)
-        rv = device.icp.get_ConfigurationStellar(200, 30, 1, 1.0F)
-        rv = device.icp.get_ConfigurationStellar(200, 48, 1, 1.0F)
-        rv = device.icp.get_ConfigurationStellar(200, 49, 1, 1.0F)
-        rv = device.icp.get_ConfigurationStellar(200, 50, 1, 1.0F)
-        rv = device.icp.get_ConfigurationStellar(200, 51, 1, 1.0F)
+        rv = device.icp.ConfigurationStellar(200, 21, 1, 1.0F)
+        rv = device.icp.ConfigurationStellar(200, 24, 1, 1.0F)
+        rv = device.icp.ConfigurationStellar(200, 22, 1, 1.0F)
+        rv = device.icp.ConfigurationStellar(200, 30, 1, 1.0F)
+        rv = device.icp.ConfigurationStellar(200, 48, 1, 1.0F)
+        rv = device.icp.ConfigurationStellar(200, 49, 1, 1.0F)
+        rv = device.icp.ConfigurationStellar(200, 50, 1, 1.0F)
+        rv = device.icp.ConfigurationStellar(200, 51, 1, 1.0F)
     End Sub
     Private Sub bntIntverifyNow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnIntverifyNow.Click
         device.icp.icpCommands.sendOTACommandByOpcodeoffset(200, 200, CByte(150), 1, True)

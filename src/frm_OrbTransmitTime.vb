@@ -67,9 +67,9 @@ Public Class frm_OrbTransmitTime
     ''' </summary>
     Public Sub requestReportParameters()
         ' These are the two values that populate reads back, at offsets 1 and 2 of opcode 200.
-        rv = device.icp.get_ConfigurationStellar(200, 1)
-        rv = device.icp.get_ConfigurationStellar(200, 2)
-        rv = device.icp.get_CommunicationsCommandOrbcomm(16)
+        rv = device.icp.ConfigurationStellar(200, 1)
+        rv = device.icp.ConfigurationStellar(200, 2)
+        rv = device.icp.CommunicationsCommandOrbcomm(16)
     End Sub
 
     ''' <summary>

@@ -154,7 +154,7 @@ Public Class frm_TransmitTime
             lblText.Font = New Font(Me.Font, FontStyle.Bold)
             ' The low-battery or weak-signal wording is used when battery volts read below 10 or
             ' the colour returned for the RSSI is not Lime.
-            If Val(device.BatteryVolts) < 10 Or device.radio(Val(device.radio.RSSI)) <> Color.Lime Then
+            If Val(device.BatteryVolts) < 10 Or device.radio.RSSIcolor(Val(device.radio.RSSI)) <> Color.Lime Then
                 lblText.Text = "Could not save Report time information due to errors possibly from low battery or low signal strength.  "
             Else
                 lblText.Text = "Could not save Report time information.  "

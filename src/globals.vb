@@ -125,7 +125,7 @@ Module globals
 
     Public device As bhUnit
     Public devicePort As bhCom
-    Public bhUSBPort As usbxpress
+    Public bhUSBPort As bhUSB
 
     Public sPort As Integer
     Public sBaud As Integer

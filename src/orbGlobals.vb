@@ -555,6 +555,26 @@ Module orbGlobals
     Public Const ORB_DATA_TYPE_ASCII          As Byte = 5
     Public Const ORB_DATA_TYPE_BINARY         As Byte = 6
 
+    'wire data-type code of a CONFIGRESPONSE, as the ORB_DATA_TYPE_* values above
+    Public Enum eDataTypes As Byte
+        none = ORB_DATA_TYPE_NODATA
+        [char] = ORB_DATA_TYPE_CHAR
+        int16 = ORB_DATA_TYPE_SHORT
+        longInt = ORB_DATA_TYPE_LONG
+        [single] = ORB_DATA_TYPE_FLOAT
+        charString = ORB_DATA_TYPE_ASCII
+        longString = ORB_DATA_TYPE_BINARY
+    End Enum
+
+    'ICP channel type, as ctlChannelSingleICP.thisChannelType reads it: 1=AI, 2 = AO, 3=DI, 4=DO
+    Public Enum eChannelType As Byte
+        analogInput = 1
+        analogOutput = 2
+        digitalInput = 3
+        digitalOutput = 4
+        ioExpander = 5
+    End Enum
+
     'ERROR CODE RETURNED FOR PARSED DATA
     ''' <summary>
     ''' Setting to successfully parse the packet (for the amount of data that we know how to parse).
