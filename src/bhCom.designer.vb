@@ -28,12 +28,19 @@ Partial Class bhCom
     Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container
         Me.serPort = New System.IO.Ports.SerialPort(Me.components)
+        Me.tmrPort = New System.Windows.Forms.Timer(Me.components)
         '
         'serPort
         '
         Me.serPort.DtrEnable = True
         Me.serPort.ReadBufferSize = 1024
         Me.serPort.WriteBufferSize = 512
+        '
+        'tmrPort
+        '
+        Me.tmrPort.Enabled = True
+        Me.tmrPort.Interval = 20
     End Sub
     Friend WithEvents serPort As System.IO.Ports.SerialPort
+    Friend WithEvents tmrPort As System.Windows.Forms.Timer
 End Class

@@ -639,6 +639,13 @@ Public Class bhCom
 
     End Sub
 
+    ''' <summary>
+    ''' Hands waiting bytes to OnComm where the port raises no DataReceived (Mono).
+    ''' </summary>
+    Private Sub tmrPort_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles tmrPort.Tick
+        If serPort.IsOpen AndAlso serPort.BytesToRead > 0 Then OnComm(serPort, Nothing)
+    End Sub
+
     Private Sub bhCom_ResponseReceived(ByVal NumResponses As Integer) Handles Me.ResponseReceived
 
     End Sub

@@ -417,6 +417,13 @@ Public Class bhOrb
     ''' Raised on a SerialPort worker thread, not the UI thread. Events raised from here need Invoke
     ''' before they touch controls.
     ''' </summary>
+    ''' <summary>
+    ''' Hands waiting bytes to DataReceived where the port raises no such event (Mono).
+    ''' </summary>
+    Private Sub tmrPort_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles tmrPort.Tick
+        If orbPort.IsOpen AndAlso orbPort.BytesToRead > 0 Then DataReceived(orbPort, Nothing)
+    End Sub
+
     Public Sub DataReceived(ByVal sender As Object, ByVal e As System.IO.Ports.SerialDataReceivedEventArgs) Handles orbPort.DataReceived
 
         Dim mystr As String = ""

@@ -145,10 +145,10 @@ Public Class configTool
         Try
             mainRegKey = "HKEY_CURRENT_USER\Environment\UCTTest"
             Dim SubReadOnly As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey(mainRegKey, Microsoft.Win32.RegistryKeyPermissionCheck.ReadSubTree)
-            ' Registry.GetValue returns Nothing when the key is missing, which converts to False.
-            ' It returns the default True when the key exists but the value name does not. Any
-            ' exception is swallowed and leaves uctTest as it was.
-            uctTest = My.Computer.Registry.GetValue(mainRegKey, "True", True)
+            ' A missing key gives False (checked first: Mono's Registry.GetValue returns the
+            ' default for a missing key too). GetValue returns the default True when the key exists
+            ' but the value name does not. Any exception is swallowed and leaves uctTest as it was.
+            uctTest = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Environment\UCTTest") IsNot Nothing AndAlso My.Computer.Registry.GetValue(mainRegKey, "True", True)
         Catch ex As Exception
         End Try
         mnuAdvanced.Enabled = True
