@@ -643,7 +643,11 @@ Public Class bhCom
     ''' Hands waiting bytes to OnComm where the port raises no DataReceived (Mono).
     ''' </summary>
     Private Sub tmrPort_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles tmrPort.Tick
-        If serPort.IsOpen AndAlso serPort.BytesToRead > 0 Then OnComm(serPort, Nothing)
+        Try
+            If serPort.IsOpen AndAlso serPort.BytesToRead > 0 Then OnComm(serPort, Nothing)
+        Catch ex As System.IO.IOException
+            ' the device has gone away: there is nothing to hand on
+        End Try
     End Sub
 
     Private Sub bhCom_ResponseReceived(ByVal NumResponses As Integer) Handles Me.ResponseReceived

@@ -421,7 +421,11 @@ Public Class bhOrb
     ''' Hands waiting bytes to DataReceived where the port raises no such event (Mono).
     ''' </summary>
     Private Sub tmrPort_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles tmrPort.Tick
-        If orbPort.IsOpen AndAlso orbPort.BytesToRead > 0 Then DataReceived(orbPort, Nothing)
+        Try
+            If orbPort.IsOpen AndAlso orbPort.BytesToRead > 0 Then DataReceived(orbPort, Nothing)
+        Catch ex As System.IO.IOException
+            ' the device has gone away: there is nothing to hand on
+        End Try
     End Sub
 
     Public Sub DataReceived(ByVal sender As Object, ByVal e As System.IO.Ports.SerialDataReceivedEventArgs) Handles orbPort.DataReceived

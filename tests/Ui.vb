@@ -8,8 +8,10 @@ Imports System.Threading
 Public NotInheritable Class Ui
     Private Shared invoker As Control
 
-    Private Shared Sub EnsureStarted()
+    Friend Shared Sub EnsureStarted()
         If invoker IsNot Nothing Then Return
+        ' the program looks for its ports (COMn) in the working folder: a fresh one per run
+        If Environment.GetEnvironmentVariable("UCT_WORKDIR") IsNot Nothing Then Environment.CurrentDirectory = Environment.GetEnvironmentVariable("UCT_WORKDIR")
         Dim ready As New ManualResetEvent(False)
         Dim t As New Thread(
             Sub()
@@ -71,11 +73,39 @@ Public NotInheritable Class Ui
     End Property
 
     ''' <summary>
-    ''' Starts the program afresh on the UI thread: a new main form whose Load runs as at start.
+    ''' Starts the program afresh on the UI thread, as a user does after closing it: a new main
+    ''' form whose Load runs as at start.
     ''' </summary>
     Public Shared Function StartProgram() As configTool
-        UniversalConfigTool.My.MyProject.Forms.configTool = Nothing
+        Dim forms = UniversalConfigTool.My.MyProject.Forms
+        Dim last = forms.configTool
+        ' the last run's ports are let go as its closing does (without ending the test's UI loop)
+        last.tmrMain.Enabled = False
+        If last.bhPort IsNot Nothing AndAlso last.bhPort.portOpen Then last.bhPort.portOpen = False
+        If last.bhOrbPort IsNot Nothing AndAlso last.bhOrbPort.portOpen Then last.bhOrbPort.portOpen = False
+        forms.configTool = Nothing
         MainForm.Show()
         Return MainForm
     End Function
+
+    ''' <summary>Keeps the UI running until the condition holds; fails after the timeout.</summary>
+    Public Shared Sub WaitUntil(condition As Func(Of Boolean), Optional seconds As Integer = 60)
+        Dim deadline = DateTime.Now.AddSeconds(seconds)
+        While Not condition()
+            If DateTime.Now > deadline Then Throw New TimeoutException("condition not met in " & seconds & " s")
+            System.Windows.Forms.Application.DoEvents()
+            Threading.Thread.Sleep(10)
+        End While
+    End Sub
+
+    ''' <summary>The text of a message box the program shows (Mono's MessageBoxForm).</summary>
+    Public Shared Function MessageText(box As Form) As String
+        Dim field = box.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Return CStr(field.GetValue(box))
+    End Function
+
+    ''' <summary>Answers the next message box, as a user would.</summary>
+    Public Shared Sub WhenMessageBox(answer As Action(Of Form))
+        WhenShown(Of Form)(answer, Function(f) f.GetType().Name = "MessageBoxForm")
+    End Sub
 End Class

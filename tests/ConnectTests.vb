@@ -1,0 +1,161 @@
+Imports UniversalConfigTool.My
+
+''' <summary>
+''' Connecting to a unit (J01-J05) through configTool, globals.device and bhCom on a pty to the
+''' unit simulator, and the identification rules they rest on.
+''' </summary>
+Public Class ConnectTests
+
+    Private Shared Sub SavePort(port As Byte)
+        With MySettings.Default
+            .RememberLastPort = True : .SavedPort = port : .SavedSerialProtocol = 1 : .savedBaud = 9600
+        End With
+    End Sub
+
+    Private Shared Sub ForgetPort()
+        MySettings.Default.SavedPort = 0
+    End Sub
+
+    ''' <summary>Picks the listed unit on the port in the Find Devices dialog, as a user does.</summary>
+    Private Shared Sub WhenFindDevicesListsPick(port As String)
+        Ui.WhenShown(Of frmComms)(
+            Sub(dialog)
+                dialog.cmbPorts.SelectedIndex = dialog.cmbPorts.Items.Cast(Of String).ToList().FindIndex(Function(item) item.StartsWith(port & ":"))
+                dialog.btnButton.PerformClick()
+            End Sub,
+            Function(dialog) dialog.btnButton.Text = "Select")
+    End Sub
+
+    Private Shared Function Panels(main As configTool) As String()
+        Return main.tblLayoutLeft.Controls.Cast(Of Control).Concat(main.tblLayoutRight.Controls.Cast(Of Control)).Select(Function(c) c.GetType().Name).ToArray()
+    End Function
+
+    <Fact>
+    Public Sub J02_FindDevicesListsTheUnitAndSelectingItShowsIt()
+        Using unit As New SimulatedUnit(3, "RM4010 V4.26")
+            Ui.Run(
+                Sub()
+                    ForgetPort()
+                    WhenFindDevicesListsPick("COM3")
+                    Dim main = Ui.StartProgram()
+                    Assert.Equal("Configuration Toolkit: " & globals.device.unitNameDisplayed & " (" & globals.device.radio.supportedRadios("SAT") & ") on COM3", main.Text)
+                    Assert.Equal(3, CInt(MySettings.Default.SavedPort))
+                    Assert.Equal(1, CInt(MySettings.Default.SavedSerialProtocol))
+                    Assert.Contains("ctlGPS", Panels(main))
+                    Assert.Contains("ctlRM4010Voltage", Panels(main))
+                End Sub)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub J01_NextStartGoesStraightToTheSavedPort()
+        Using unit As New SimulatedUnit(3, "RM4010 V4.26")
+            Ui.Run(
+                Sub()
+                    SavePort(3)
+                    Dim dialogShown = False
+                    Ui.WhenShown(Of frmComms)(Sub(dialog) dialogShown = True)
+                    Dim main = Ui.StartProgram()
+                    Assert.False(dialogShown)
+                    Assert.EndsWith("on COM3", main.Text)
+                    Assert.Equal("RM4010", globals.device.unitType)
+                    Assert.Equal("100234", globals.device.serialNumber.ToString())
+                End Sub)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub J04_ReadUnitSettingsReadsEverythingAgain()
+        Using unit As New SimulatedUnit(3, "RM4010 V4.26")
+            Ui.Run(
+                Sub()
+                    SavePort(3)
+                    Dim main = Ui.StartProgram()
+                    ' the unit's serial number changes behind the program's back
+                    Assert.Equal("OK", globals.device.doTxRx(main.bhPort, "cs 100999"))
+                    main.mnuReadUnitSettings.PerformClick()
+                    Assert.Equal("100999", globals.device.serialNumber.ToString())
+                    Assert.EndsWith("on COM3", main.Text)
+                End Sub)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub J03_SerialPortMenuSwitchesToAnotherUnitOnAnotherPort()
+        Using rm As New SimulatedUnit(3, "RM4010 V4.26"), sdt As New SimulatedUnit(4, "SDT16-SAT V2.20")
+            Ui.Run(
+                Sub()
+                    SavePort(3)
+                    Dim main = Ui.StartProgram()
+                    Assert.Equal("RM4010", globals.device.unitType)
+                    WhenFindDevicesListsPick("COM4")
+                    main.mnuSerialPort.PerformClick()
+                    Assert.Equal("SDT16", globals.device.unitType)
+                    Assert.EndsWith("on COM4", main.Text)
+                    Assert.Contains("ctlChannelsSDT", Panels(main))
+                    Assert.DoesNotContain("ctlGPS", Panels(main))
+                End Sub)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub J05_PollUpdatesClockPowerAndGps()
+        Using unit As New SimulatedUnit(3, "RM4010 V4.26")
+            Ui.Run(
+                Sub()
+                    SavePort(3)
+                    Dim main = Ui.StartProgram()
+                    ' the unit's clock, power and GPS change; the poll picks them up
+                    globals.device.doTxRx(main.bhPort, "st 01 02 03")
+                    globals.device.doTxRx(main.bhPort, "MV 11.10 12.20 13.30")
+                    globals.device.doTxRx(main.bhPort, "GS GPS fix 3D ant 1 sats 3 pos el/lon/lat 100.0 -70.5000 41.2500")
+                    main.tmrMain.Interval = 200
+                    Dim gps = main.tblLayoutRight.Controls("ctlGPS").Controls("grpGPS")
+                    Ui.WaitUntil(Function() gps.Controls("lblSatellites").Text.EndsWith(": 3"))
+                    Assert.StartsWith("01:02", main.tblLayoutRight.Controls.OfType(Of ctlUnitConfiguration).Single().lblClock.Text)
+                    Assert.Equal("Latitude: 41.2500", gps.Controls("lblLat").Text)
+                    Assert.Equal("Antenna Status: Antenna Open", gps.Controls("lblAntenna").Text)
+                    Assert.Equal(11.1D, globals.device.APMBatteryVolts)
+                End Sub)
+        End Using
+    End Sub
+
+    <Theory>
+    <InlineData("SDT16-SAT V2.20", 36, "SAT", "ctlChannelsSDT")>
+    <InlineData("AMR6-ORB V1.20", 18, "ORB", "ctlChannelsAMR")>
+    <InlineData("RM1040 V1.10", 41, "GSM", "ctlChannelsAMR")>
+    <InlineData("RM4010 V4.26", 37, "SAT", "ctlChannels4AM")>
+    Public Sub EachFamilyIsIdentifiedFromItsGvReplyAndShowsItsPanels(gv As String, code As Integer, radio As String, channels As String)
+        Using unit As New SimulatedUnit(3, gv)
+            Ui.Run(
+                Sub()
+                    SavePort(3)
+                    Dim main = Ui.StartProgram()
+                    Assert.Equal(code, globals.device.BHUnitCode)
+                    Assert.Equal(radio, globals.device.radio.radioType)
+                    Assert.Contains(channels, Panels(main))
+                End Sub)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AnUnsupportedUnitIsRefused()
+        Using unit As New SimulatedUnit(3, "APM4 V1.00")
+            Ui.Run(
+                Sub()
+                    SavePort(3)
+                    Dim offered As String = Nothing
+                    Ui.WhenShown(Of frmComms)(
+                        Sub(dialog)
+                            offered = dialog.lblDescription.Text
+                            dialog.btnButton.PerformClick()
+                        End Sub,
+                        Function(dialog) dialog.btnButton.Text = "Quit")
+                    Dim main = Ui.StartProgram()
+                    Assert.Contains("No Supported units", offered)
+                    Assert.Equal(0, CInt(globals.sPort))
+                    Assert.Empty(Panels(main))
+                End Sub)
+        End Using
+    End Sub
+End Class
