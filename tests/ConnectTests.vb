@@ -158,4 +158,30 @@ Public Class ConnectTests
                 End Sub)
         End Using
     End Sub
+
+    <Fact>
+    Public Sub AUnitReplacedByAnUnsupportedOneIsReportedNotFoundOnReRead()
+        Using unit As New SimulatedUnit(3, "RM4010 V4.26")
+            Ui.Run(
+                Sub()
+                    SavePort(3)
+                    Ui.StartProgram()
+                End Sub)
+        End Using
+        Using unit As New SimulatedUnit(3, "APM4 V1.00")
+            Ui.Run(
+                Sub()
+                    Dim message As String = Nothing
+                    Ui.WhenMessageBox(
+                        Sub(box)
+                            message = Ui.MessageText(box)
+                            box.Close()
+                        End Sub)
+                    Ui.MainForm.mnuReadUnitSettings.PerformClick()
+                    Assert.Equal("Unit not found.  Check if unit is still connected.", message)
+                    Assert.Equal(1, globals.device.BHUnitCode)
+                    Assert.Empty(Panels(Ui.MainForm))
+                End Sub)
+        End Using
+    End Sub
 End Class
