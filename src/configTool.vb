@@ -575,12 +575,12 @@ Public Class configTool
         End If
 
         ' The right table has auto-sized rows 1 to 3 between two fixed 5-pixel rows. Configuration
-        ' goes in row 1 and the GPS or placeholder control in row 3.
+        ' goes in row 1, the GPS or placeholder control in row 2 and the channels in row 3.
         tblLayoutRight.Controls.Add(myctlUnitConfiguration, 0, 1)
         If bDoesGPS Then
-            tblLayoutRight.Controls.Add(myctlGPS, 0, 3)
+            tblLayoutRight.Controls.Add(myctlGPS, 0, 2)
         Else
-            tblLayoutRight.Controls.Add(myctlPlaceHolder, 0, 3)
+            tblLayoutRight.Controls.Add(myctlPlaceHolder, 0, 2)
         End If
 
         ' The link starts visible, so a radio type not listed below leaves the comms panel empty

@@ -134,6 +134,10 @@ Public Class ConnectTests
                     Assert.Equal(code, globals.device.BHUnitCode)
                     Assert.Equal(radio, globals.device.radio.radioType)
                     Assert.Contains(channels, Panels(main))
+                    ' the channels stand in their own row, below the GPS or placeholder panel
+                    Dim channelPanel = main.tblLayoutRight.Controls.Cast(Of Control).Single(Function(c) c.GetType().Name = channels)
+                    Assert.Equal(3, main.tblLayoutRight.GetPositionFromControl(channelPanel).Row)
+                    Assert.True(channelPanel.Height > 100)
                 End Sub)
         End Using
     End Sub
