@@ -104,6 +104,12 @@ Public NotInheritable Class Ui
         Return CStr(field.GetValue(box))
     End Function
 
+    ''' <summary>Clicks a link label's first link, as a user would.</summary>
+    Public Shared Sub ClickLink(link As LinkLabel)
+        Dim onLinkClicked = GetType(LinkLabel).GetMethod("OnLinkClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        onLinkClicked.Invoke(link, {New LinkLabelLinkClickedEventArgs(link.Links(0))})
+    End Sub
+
     ''' <summary>Answers the next message box, as a user would.</summary>
     Public Shared Sub WhenMessageBox(answer As Action(Of Form))
         WhenShown(Of Form)(answer, Function(f) f.GetType().Name = "MessageBoxForm")

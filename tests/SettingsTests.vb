@@ -1,0 +1,149 @@
+Imports UniversalConfigTool.My
+
+''' <summary>
+''' Unit-settings jobs (J09-J21): each reached from the main window, written through the program's
+''' own classes to the unit simulator, and read back.
+''' </summary>
+Public Class SettingsTests
+
+    ''' <summary>Starts the program on the unit at COM3 (saved port), as the next start does.</summary>
+    Private Shared Function StartOnCom3() As configTool
+        With MySettings.Default
+            .RememberLastPort = True : .SavedPort = 3 : .SavedSerialProtocol = 1 : .savedBaud = 9600
+        End With
+        Return Ui.StartProgram()
+    End Function
+
+    ''' <summary>What the unit now holds for a read command.</summary>
+    Private Shared Function UnitHolds(main As configTool, command As String) As String
+        Return globals.device.doTxRx(main.bhPort, command)
+    End Function
+
+    Private Shared Function Panel(Of T As Control)(main As configTool) As T
+        Return main.tblLayoutLeft.Controls.Cast(Of Control).Concat(main.tblLayoutRight.Controls.Cast(Of Control)).OfType(Of T).Single()
+    End Function
+
+    <Fact>
+    Public Sub J09_ControllerClockSetsClockAndUtcOffset()
+        Using unit As New SimulatedUnit(3, "RM4010 V4.26")
+            Ui.Run(
+                Sub()
+                    Dim main = StartOnCom3()
+                    Ui.WhenShown(Of frm_Clock)(
+                        Sub(f)
+                            f.dtControllerClock.Value = Date.Today.AddHours(7).AddMinutes(8)
+                            f.nmTimeZone.Value = -5
+                            f.cmdSave.PerformClick()
+                        End Sub)
+                    main.mnuClock.PerformClick()
+                    Assert.StartsWith("07:08", UnitHolds(main, "st"))
+                    Assert.Equal("-5", UnitHolds(main, "uo"))
+                    Assert.Equal("07:08", Panel(Of ctlUnitConfiguration)(main).lblClock.Text)
+                End Sub)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub J10_TransmissionScheduleSetsReportAndCaptureTimeFromTheChangeLink()
+        Using unit As New SimulatedUnit(3, "AMR6-ORB V1.20")
+            Ui.Run(
+                Sub()
+                    Dim main = StartOnCom3()
+                    Ui.WhenShown(Of frm_TransmitTime)(
+                        Sub(f)
+                            f.dtReportTime.Value = Date.Today.AddHours(9).AddMinutes(30)
+                            f.cmbReportInterval.SelectedItem = globals.device.transmitIntervals(720)
+                            f.dtCaptureTime.Value = Date.Today.AddHours(23)
+                            f.cmdSave.PerformClick()
+                        End Sub)
+                    Ui.ClickLink(Panel(Of ctlUnitConfiguration)(main).lnkChangeTransmit)
+                    Assert.Equal("09 30 00 720", UnitHolds(main, "rt"))
+                    Assert.Equal("23 00 00", UnitHolds(main, "ct 1"))
+                    Assert.Equal("09:30:00", Panel(Of ctlUnitConfiguration)(main).lblTransmitTime.Text)
+                End Sub)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub J11_BatteryInformationSetsInstallDateAndOutageDelaysFromThePowerPanel()
+        Using unit As New SimulatedUnit(3, "RM4010 V4.26")
+            Ui.Run(
+                Sub()
+                    Dim main = StartOnCom3()
+                    Ui.WhenShown(Of frm_Battery)(
+                        Sub(f)
+                            f.dtInstallDate.Value = New Date(2024, 7, 1)
+                            f.spinnerFail.Value = 7
+                            f.cmdSave.PerformClick()
+                        End Sub)
+                    Ui.ClickLink(Panel(Of ctlRM4010Voltage)(main).lnkRM4010Voltage)
+                    Assert.Equal("1 07/01/2024 12.6V", UnitHolds(main, "bi"))
+                    Assert.Equal("7 10 5 1440", UnitHolds(main, "AF"))
+                    Assert.Equal(7, globals.device.APMFailTime)
+                End Sub)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub J12_ModbusCommSettingsWritesProtocolLineAndUnitId_AndRefusesABadUnitId()
+        Using unit As New SimulatedUnit(3, "SDT16-SAT V2.20")
+            Ui.Run(
+                Sub()
+                    Dim main = StartOnCom3()
+                    Dim refusal As String = Nothing
+                    Ui.WhenMessageBox(
+                        Sub(box)
+                            refusal = Ui.MessageText(box)
+                            box.Close()
+                        End Sub)
+                    Ui.WhenShown(Of frm_Modbus_Baud)(
+                        Sub(f)
+                            f.txtUnitId.Text = "300"
+                            f.cmdSave.PerformClick()
+                            f.Close()
+                        End Sub)
+                    main.mnuModbusPort.PerformClick()
+                    Assert.Equal("Unit Id should be 1-255", refusal)
+                    Assert.Equal("1", UnitHolds(main, "mu"))
+
+                    Ui.WhenShown(Of frm_Modbus_Baud)(
+                        Sub(f)
+                            f.cmbProtocol.SelectedItem = "ASCII"
+                            f.cmbBaudRate.SelectedItem = 4800
+                            f.txtUnitId.Text = "7"
+                            f.cmdSave.PerformClick()
+                        End Sub)
+                    main.mnuModbusPort.PerformClick()
+                    Assert.Equal("A", UnitHolds(main, "mp"))
+                    Assert.StartsWith("4800 N 8 1", UnitHolds(main, "mx"))
+                    Assert.Equal("7", UnitHolds(main, "mu"))
+                    Assert.Equal("ASCII", main.myctlConfigurationSDT.lblProtocol.Text)
+                    Assert.Equal("4800 N 8 1", main.myctlConfigurationSDT.lblBaudRate.Text)
+                    Assert.Equal("7", main.myctlConfigurationSDT.lblUnitID.Text)
+                End Sub)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub J13_AlarmDelayRefusesOutOfRangeAndWritesAValidOne()
+        Using unit As New SimulatedUnit(3, "SDT16-SAT V2.20")
+            Ui.Run(
+                Sub()
+                    Dim main = StartOnCom3()
+                    Dim refusal As String = Nothing
+                    Ui.WhenShown(Of frm_SDT_AlarmDelay)(
+                        Sub(f)
+                            f.txtAlarmDelay.Text = "90000"
+                            f.cmdSave.PerformClick()
+                            refusal = f.lblText.Text
+                            f.txtAlarmDelay.Text = "600"
+                            f.cmdSave.PerformClick()
+                        End Sub)
+                    main.mnuModbusAlarmDelay.PerformClick()
+                    Assert.StartsWith("Whole number between 0 and 86400 required.", refusal)
+                    Assert.Equal("600", UnitHolds(main, "ma"))
+                    Assert.Equal("600", main.myctlConfigurationSDT.lblAlarmDelay.Text)
+                End Sub)
+        End Using
+    End Sub
+End Class
