@@ -601,7 +601,7 @@ Public Class modbusUnit
                                             Else
                                                 goodValues = False
                                             End If
-                                        Case 25, 48, 49, 50, 36, 57
+                                        Case 25, 47, 48, 49, 50, 36, 57
                                             If index = Val(sValues(1)) - 1 And UBound(sValues) > 0 Then
                                                 If (device.unitType.Equals("SDT16") Or device.unitType.Contains("RM30")) And UBound(sValues) >= 4 Then
                                                     Me.Registers(index).RegAddress = Format(Val(sValues(2)), "00000")

@@ -146,4 +146,88 @@ Public Class SettingsTests
                 End Sub)
         End Using
     End Sub
+    <Fact>
+    Public Sub J15_TriggerSettingsWritesConditionAndDebounce()
+        Using unit As New SimulatedUnit(3, "SDT16-SAT V2.20")
+            Ui.Run(
+                Sub()
+                    Dim main = StartOnCom3()
+                    Ui.WhenShown(Of frm_SDT_TriggerSettings)(
+                        Sub(f)
+                            f.rbHigh.Checked = True
+                            f.txtDebounce.Text = "2.5"
+                            f.txtDebounce.Modified = True
+                            f.cmdSave.PerformClick()
+                        End Sub)
+                    Ui.ClickLink(main.myctlChannelInformationSDT.lnkChangeInputSettingsgs)
+                    Assert.Equal("H", UnitHolds(main, "mc"))
+                    Assert.Equal("40", UnitHolds(main, "db"))
+                    Assert.Equal("H", globals.device.modbus.AlarmInputCondition)
+                End Sub)
+        End Using
+    End Sub
+
+    <Theory>
+    <InlineData("SDT16-SAT V2.20")>
+    <InlineData("RM3010 V1.00")>
+    Public Sub J16_ReadNowShowsTheLiveModbusReadings(gv As String)
+        Using unit As New SimulatedUnit(3, gv)
+            Ui.Run(
+                Sub()
+                    Dim main = StartOnCom3()
+                    main.myctlChannelInformationSDT.btnReadNow.PerformClick()
+                    Assert.Equal("1234", main.myctlChannelsSDT(0).lblReading.Text)
+                    Assert.Equal("1234", globals.device.modbus.Registers(0).RegReading)
+                End Sub)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub J17_MeterSetupWritesMeterFactorIndexAndReading()
+        Using unit As New SimulatedUnit(3, "AMR6-ORB V1.20")
+            Ui.Run(
+                Sub()
+                    Dim main = StartOnCom3()
+                    Ui.WhenShown(Of frm_AMR6_ChannelConfig)(
+                        Sub(f)
+                            f.nmRead_3.Value = 2
+                            f.nmRead_2.Value = 3
+                            f.nmRead_1.Value = 4
+                            f.nmRead_0.Value = 5
+                            f.cmdSave.PerformClick()
+                        End Sub)
+                    main.mnuMeterSetup.PerformClick()
+                    Assert.Equal("1 2345", UnitHolds(main, "sa 1"))
+                    Assert.Equal("1 10 3", UnitHolds(main, "ac 1"))
+                    Assert.Equal("2345", main.myctlChannelAMR.lblReading.Text)
+                End Sub)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub J18_AmrUpdateShowsTheMeterAsItTurns()
+        Using unit As New SimulatedUnit(3, "RM1040 V1.10")
+            Ui.Run(
+                Sub()
+                    Dim main = StartOnCom3()
+                    UnitHolds(main, "sa 5000")
+                    main.myctlChannelAMR.btnReadNow.PerformClick()
+                    Assert.Equal("5000", main.myctlChannelAMR.lblReading.Text)
+                End Sub)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub J20_ApmUpdateShowsTheInputsAsTheyChange()
+        Using unit As New SimulatedUnit(3, "RM4010 V4.26")
+            Ui.Run(
+                Sub()
+                    Dim main = StartOnCom3()
+                    Assert.Equal("HI", main.myctlChannelsAPM(4).lblInput.Text)
+                    UnitHolds(main, "gi 5 LOW LO")
+                    main.myctlChannelInformationAPM.btnReadNow.PerformClick()
+                    Assert.Equal("LO", main.myctlChannelsAPM(4).lblInput.Text)
+                End Sub)
+        End Using
+    End Sub
 End Class

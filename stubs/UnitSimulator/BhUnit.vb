@@ -13,6 +13,8 @@ Public Class BhUnit
     Public ReadOnly Radio As String = "AER"
 
     Private ReadOnly settings As New Dictionary(Of String, String)
+    ''' <summary>Live Modbus register readings by channel (what the meters attached report).</summary>
+    Private ReadOnly registerReadings As New Dictionary(Of String, String)
     Private clockOffset As TimeSpan = TimeSpan.Zero
     Private testPacketReads As Integer = -1
 
@@ -135,7 +137,7 @@ Public Class BhUnit
                 s("mu") = "1" : s("mx") = "9600 N 8 1 1 2" : s("mc") = "N" : s("db") = "32"
                 For n = 1 To 16
                     s("ms " & n) = n & If(n = 1, " 40001 0 2 1", " 0 0 0 0")
-                    s("reading " & n) = (1233 + n).ToString()
+                    registerReadings(n.ToString()) = (1233 + n).ToString()
                 Next
                 If HardwareName = "RM3012" Then s("MV") = "dc:12.10 bat:12.60 12v:12.00"
         End Select
@@ -191,6 +193,11 @@ Public Class BhUnit
                 Return "OK"
             Case "mc"
                 value = value.ToUpper()
+            Case "sa"
+                ' the meter reading set is the current read that ga reports
+                Dim ga = settings("ga").Split(" "c)
+                ga(1) = value
+                settings("ga") = String.Join(" ", ga)
         End Select
         If keyTokens.Length = 2 AndAlso channelEchoed.Contains(base) Then value = keyTokens(1) & " " & value
         settings(key) = value
@@ -223,7 +230,7 @@ Public Class BhUnit
         If Not settings.ContainsKey("ms " & channel) Then Return "ERR"
         Dim map = settings("ms " & channel).Split(" "c)
         If Val(map(1)) <= 0 Then Return "ERR"
-        Dim reading = settings("reading " & channel)
+        Dim reading = registerReadings(channel)
         Dim reply = settings("mu") & " " & channel & " " & map(1) & " " & reading & " " & reading
         If HardwareName.StartsWith("SDT16") AndAlso Radio = "AER" Then reply = channel & " " & map(1) & " " & reading & " " & reading
         If HardwareName.StartsWith("RM30") Then reply &= vbCr & "OK mg " & channel
