@@ -230,4 +230,73 @@ Public Class SettingsTests
                 End Sub)
         End Using
     End Sub
+    <Fact>
+    Public Sub J14_ChannelLinkMapsAndUnmapsARegister_AndRefusesAnAddressOutOfRange()
+        Using unit As New SimulatedUnit(3, "SDT16-SAT V2.20")
+            Ui.Run(
+                Sub()
+                    Dim main = StartOnCom3()
+                    Dim refusal As String = Nothing
+                    Ui.WhenShown(Of frm_SDT_ChannelConfig)(
+                        Sub(f)
+                            f.txtRegisterAddress.Text = "12345"
+                            refusal = If(f.cmdSave.Enabled, "", f.lblText.Text)
+                            f.txtRegisterAddress.Text = "10"
+                            f.rbHoldingRegister.Checked = True
+                            f.cmbDataType.SelectedItem = "16 Bit Integer"
+                            f.cmdSave.PerformClick()
+                        End Sub)
+                    Ui.ClickLink(main.myctlChannelsSDT(2).lnkChannelSettings)
+                    Assert.NotEmpty(refusal)
+                    Dim mapped = UnitHolds(main, "ms 3").Split(" "c)
+                    Assert.Equal("3", mapped(0))
+                    Assert.Equal("40010", mapped(1))
+                    Assert.True(globals.device.modbus.Registers(2).mapped)
+
+                    Ui.WhenShown(Of frm_SDT_ChannelConfig)(Sub(f) f.cmdUnmap.PerformClick())
+                    Ui.ClickLink(main.myctlChannelsSDT(0).lnkChannelSettings)
+                    Assert.Equal("1 0 0 0 0", UnitHolds(main, "ms 1"))
+                End Sub)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub J19_ApmChannelDialogSetsDebounceAndDisables_AndRefusesABadDebounce()
+        Using unit As New SimulatedUnit(3, "RM4010 V4.26")
+            Ui.Run(
+                Sub()
+                    Dim main = StartOnCom3()
+                    Dim refusal As String = Nothing
+                    Ui.WhenShown(Of frm_APM_ChannelConfig)(
+                        Sub(f)
+                            Ui.WhenMessageBox(
+                                Sub(box)
+                                    refusal = Ui.MessageText(box)
+                                    box.Close()
+                                End Sub)
+                            f.txtDebounce.Text = "abc"
+                            f.cmdSave.PerformClick()
+                        End Sub)
+                    main.myctlChannelsAPM(4).cmdChannel.PerformClick()
+                    Assert.Equal("The Debounce Filter value must be a number.", refusal)
+                    Assert.Equal("5 1 90 300 60", UnitHolds(main, "cc 5"))
+
+                    Ui.WhenShown(Of frm_APM_ChannelConfig)(
+                        Sub(f)
+                            f.txtDebounce.Text = "120"
+                            f.cmdSave.PerformClick()
+                        End Sub)
+                    main.myctlChannelsAPM(4).cmdChannel.PerformClick()
+                    Assert.Equal("5 1 90 1920 60", UnitHolds(main, "cc 5")) ' 120 s in 1/16 s
+
+                    Ui.WhenShown(Of frm_APM_ChannelConfig)(
+                        Sub(f)
+                            f.chkEnable.Checked = False
+                            f.cmdSave.PerformClick()
+                        End Sub)
+                    main.myctlChannelsAPM(4).cmdChannel.PerformClick()
+                    Assert.StartsWith("5 0 ", UnitHolds(main, "cc 5"))
+                End Sub)
+        End Using
+    End Sub
 End Class
