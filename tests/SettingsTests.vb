@@ -291,8 +291,9 @@ Public Class SettingsTests
 
                     Ui.WhenShown(Of frm_APM_ChannelConfig)(
                         Sub(f)
+                            ' unticking Enable writes at once; the dialog is then closed
                             f.chkEnable.Checked = False
-                            f.cmdSave.PerformClick()
+                            f.cmdDone.PerformClick()
                         End Sub)
                     main.myctlChannelsAPM(4).cmdChannel.PerformClick()
                     Assert.StartsWith("5 0 ", UnitHolds(main, "cc 5"))
