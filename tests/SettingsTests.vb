@@ -300,4 +300,55 @@ Public Class SettingsTests
                 End Sub)
         End Using
     End Sub
+    <Fact>
+    Public Sub J21_InterrupterVerifyThenSettingsApplyAndRefuseBadTimes()
+        Using unit As New SimulatedUnit(3, "RM4010 V4.26")
+            Ui.Run(
+                Sub()
+                    Dim main = StartOnCom3()
+                    Dim link = Panel(Of ctlUnitConfiguration)(main).pnlConfiguration.Controls.OfType(Of ctlRM4010Information).Single().lnkChangeInterruptSettings
+                    Dim verdict As String = Nothing
+                    Ui.WhenShown(Of frm_RM4010InterrupterSettings)(
+                        Sub(f)
+                            ' yes to the one-minute check, then read the verdict
+                            Ui.WhenMessageBox(
+                                Sub(ask)
+                                    Ui.WhenMessageBox(
+                                        Sub(box)
+                                            verdict = Ui.MessageText(box)
+                                            box.Close()
+                                        End Sub)
+                                    Ui.Press(ask, "Yes")
+                                End Sub)
+                            f.btnVerify.PerformClick()
+                            f.Close()
+                        End Sub)
+                    Ui.ClickLink(link)
+                    Assert.Equal("Interruption Verification Passed.", verdict)
+                    Assert.Equal("0", UnitHolds(main, "i0"))
+
+                    Dim refusal As String = Nothing
+                    Ui.WhenShown(Of frm_RM4010InterrupterSettings)(
+                        Sub(f)
+                            f.spinnerOnTime.Value = 2.5D
+                            f.btnApply.PerformClick()
+                            ' daily mode with the stop before the start is refused before anything is sent
+                            Ui.WhenMessageBox(
+                                Sub(box)
+                                    refusal = Ui.MessageText(box)
+                                    box.Close()
+                                End Sub)
+                            f.cboxMode.SelectedIndex = 1
+                            f.dateTimeStartTime.Value = Date.Today.AddHours(10)
+                            f.dateTimeStopTime.Value = Date.Today.AddHours(9)
+                            f.btnApply.PerformClick()
+                            f.Close()
+                        End Sub)
+                    Ui.ClickLink(link)
+                    Assert.Equal("25 10", UnitHolds(main, "i1"))
+                    Assert.StartsWith("Start Time must be earlier than Stop Time", refusal)
+                    Assert.Equal("0", UnitHolds(main, "i0"))
+                End Sub)
+        End Using
+    End Sub
 End Class

@@ -110,6 +110,11 @@ Public NotInheritable Class Ui
         onLinkClicked.Invoke(link, {New LinkLabelLinkClickedEventArgs(link.Links(0))})
     End Sub
 
+    ''' <summary>Presses a message box's button by its text (Yes, No, OK ...).</summary>
+    Public Shared Sub Press(box As Form, text As String)
+        box.Controls.OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = text).PerformClick()
+    End Sub
+
     ''' <summary>Answers the next message box, as a user would.</summary>
     Public Shared Sub WhenMessageBox(answer As Action(Of Form))
         WhenShown(Of Form)(answer, Function(f) f.GetType().Name = "MessageBoxForm")
