@@ -351,4 +351,17 @@ Public Class SettingsTests
                 End Sub)
         End Using
     End Sub
+    <Fact>
+    Public Sub AWriteTheUnitRefusesIsRetriedAndReportedFailed()
+        Using unit As New SimulatedUnit(3, "SDT16-SAT V2.20")
+            Ui.Run(
+                Sub()
+                    Dim main = StartOnCom3()
+                    Assert.False(globals.device.modbus.saveAlarmDelay(main.bhPort, 90000))
+                    Assert.True(globals.device.modbus.saveAlarmDelay(main.bhPort, 45))
+                    Assert.Equal("45", UnitHolds(main, "ma"))
+                End Sub)
+        End Using
+        Assert.Equal(4, IO.File.ReadAllLines("unit-COM3.log").Count(Function(l) l = "> ma 90000"))
+    End Sub
 End Class

@@ -191,6 +191,10 @@ Public Class BhUnit
                 Dim held = settings(key).Split(" "c)
                 settings(key) = value & " " & held.Last()
                 Return "OK"
+            Case "ma"
+                ' the unit takes an alarm delay of 0 to 86400 seconds only
+                Dim seconds As Integer
+                If Not Integer.TryParse(value, seconds) OrElse seconds < 0 OrElse seconds > 86400 Then Return "ERR"
             Case "mc"
                 value = value.ToUpper()
             Case "sa"
