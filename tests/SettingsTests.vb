@@ -301,6 +301,34 @@ Public Class SettingsTests
         End Using
     End Sub
     <Fact>
+    Public Sub J19_ApmChannelDialogSetsAnalogScalingAndAccumulator()
+        Using unit As New SimulatedUnit(3, "RM4010 V4.26")
+            Ui.Run(
+                Sub()
+                    Dim main = StartOnCom3()
+                    Ui.WhenShown(Of frm_APM_ChannelConfig)(
+                        Sub(f)
+                            f.txtEngUnitsMax.Text = "200"
+                            f.txtEngineeringUnits.Text = "BAR"
+                            f.cmdSave.PerformClick()
+                        End Sub)
+                    main.myctlChannelsAPM(0).cmdChannel.PerformClick()
+                    Dim scaling = UnitHolds(main, "ss 1").Split(" "c)
+                    Assert.Equal(200, Val(scaling(3)))
+                    Assert.Equal("BAR", scaling(5))
+
+                    Ui.WhenShown(Of frm_APM_ChannelConfig)(
+                        Sub(f)
+                            f.txtAccValue.Text = "4321"
+                            f.cmdSave.PerformClick()
+                        End Sub)
+                    main.myctlChannelsAPM(4).cmdChannel.PerformClick()
+                    Assert.Equal("4321", UnitHolds(main, "ac").Split(" "c)(1))
+                End Sub)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub J21_InterrupterVerifyThenSettingsApplyAndRefuseBadTimes()
         Using unit As New SimulatedUnit(3, "RM4010 V4.26")
             Ui.Run(
