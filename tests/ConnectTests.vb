@@ -89,7 +89,10 @@ Public Class ConnectTests
                     Dim main = Ui.StartProgram()
                     Assert.Equal("RM4010", globals.device.unitType)
                     WhenFindDevicesListsPick("COM4")
+                    Dim lastPanel = main.myctlRSSIpanel
                     main.mnuSerialPort.PerformClick()
+                    ' a unit switch leaves the last signal panel polling; it is stopped here
+                    lastPanel.EndUpdates()
                     Assert.Equal("SDT16", globals.device.unitType)
                     Assert.EndsWith("on COM4", main.Text)
                     Assert.Contains("ctlChannelsSDT", Panels(main))

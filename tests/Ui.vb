@@ -83,10 +83,28 @@ Public NotInheritable Class Ui
         last.tmrMain.Enabled = False
         If last.bhPort IsNot Nothing AndAlso last.bhPort.portOpen Then last.bhPort.portOpen = False
         If last.bhOrbPort IsNot Nothing AndAlso last.bhOrbPort.portOpen Then last.bhOrbPort.portOpen = False
+        StopTimers(last)
+        For Each other In System.Windows.Forms.Application.OpenForms.Cast(Of Form)().Where(Function(f) f IsNot last).ToList()
+            other.Close()
+        Next
         forms.configTool = Nothing
+        ' shared state starts afresh, as in a new process
+        configTool.bIsBusy = ""
+        globals.bAbort = False
         MainForm.Show()
         Return MainForm
     End Function
+
+    ''' <summary>Stops the timers of a control and of every control in it (its panels poll the unit).</summary>
+    Private Shared Sub StopTimers(control As Control)
+        For Each field In control.GetType().GetFields(Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public)
+            Dim timer = TryCast(field.GetValue(control), System.Windows.Forms.Timer)
+            If timer IsNot Nothing Then timer.Enabled = False
+        Next
+        For Each child As Control In control.Controls
+            StopTimers(child)
+        Next
+    End Sub
 
     ''' <summary>Keeps the UI running until the condition holds; fails after the timeout.</summary>
     Public Shared Sub WaitUntil(condition As Func(Of Boolean), Optional seconds As Integer = 60)
