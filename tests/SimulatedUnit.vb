@@ -29,6 +29,8 @@ Public NotInheritable Class SimulatedUnit
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
+        ' the program is let go before its unit is
+        Ui.Run(AddressOf Ui.StopProgram)
         If Not process.HasExited Then process.Kill()
         process.WaitForExit()
         SyncLock log

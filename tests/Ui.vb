@@ -78,15 +78,7 @@ Public NotInheritable Class Ui
     ''' </summary>
     Public Shared Function StartProgram() As configTool
         Dim forms = UniversalConfigTool.My.MyProject.Forms
-        Dim last = forms.configTool
-        ' the last run's ports are let go as its closing does (without ending the test's UI loop)
-        last.tmrMain.Enabled = False
-        If last.bhPort IsNot Nothing AndAlso last.bhPort.portOpen Then last.bhPort.portOpen = False
-        If last.bhOrbPort IsNot Nothing AndAlso last.bhOrbPort.portOpen Then last.bhOrbPort.portOpen = False
-        StopTimers(last)
-        For Each other In System.Windows.Forms.Application.OpenForms.Cast(Of Form)().Where(Function(f) f IsNot last).ToList()
-            other.Close()
-        Next
+        StopProgram()
         forms.configTool = Nothing
         ' shared state starts afresh, as in a new process
         configTool.bIsBusy = ""
@@ -94,6 +86,20 @@ Public NotInheritable Class Ui
         MainForm.Show()
         Return MainForm
     End Function
+
+    ''' <summary>
+    ''' Lets the last run go, as its closing does (without ending the test's UI loop): its timers
+    ''' stop polling, its ports close and the other windows close.
+    ''' </summary>
+    Public Shared Sub StopProgram()
+        Dim last = UniversalConfigTool.My.MyProject.Forms.configTool
+        StopTimers(last)
+        If last.bhPort IsNot Nothing AndAlso last.bhPort.portOpen Then last.bhPort.portOpen = False
+        If last.bhOrbPort IsNot Nothing AndAlso last.bhOrbPort.portOpen Then last.bhOrbPort.portOpen = False
+        For Each other In System.Windows.Forms.Application.OpenForms.Cast(Of Form)().Where(Function(f) f IsNot last).ToList()
+            other.Close()
+        Next
+    End Sub
 
     ''' <summary>Stops the timers of a control and of every control in it (its panels poll the unit).</summary>
     Private Shared Sub StopTimers(control As Control)
