@@ -6,24 +6,8 @@ Imports UniversalConfigTool.My
 ''' </summary>
 Public Class ConnectTests
 
-    Private Shared Sub SavePort(port As Byte)
-        With MySettings.Default
-            .RememberLastPort = True : .SavedPort = port : .SavedSerialProtocol = 1 : .savedBaud = 9600
-        End With
-    End Sub
-
     Private Shared Sub ForgetPort()
         MySettings.Default.SavedPort = 0
-    End Sub
-
-    ''' <summary>Picks the listed unit on the port in the Find Devices dialog, as a user does.</summary>
-    Private Shared Sub WhenFindDevicesListsPick(port As String)
-        Ui.WhenShown(Of frmComms)(
-            Sub(dialog)
-                dialog.cmbPorts.SelectedIndex = dialog.cmbPorts.Items.Cast(Of String).ToList().FindIndex(Function(item) item.StartsWith(port & ":"))
-                dialog.btnButton.PerformClick()
-            End Sub,
-            Function(dialog) dialog.btnButton.Text = "Select")
     End Sub
 
     Private Shared Function Panels(main As configTool) As String()
@@ -36,7 +20,7 @@ Public Class ConnectTests
             Ui.Run(
                 Sub()
                     ForgetPort()
-                    WhenFindDevicesListsPick("COM3")
+                    Ui.WhenFindDevicesListsPick("COM3")
                     Dim main = Ui.StartProgram()
                     Assert.Equal("Configuration Toolkit: " & globals.device.unitNameDisplayed & " (" & globals.device.radio.supportedRadios("SAT") & ") on COM3", main.Text)
                     Assert.Equal(3, CInt(MySettings.Default.SavedPort))
@@ -52,10 +36,9 @@ Public Class ConnectTests
         Using unit As New SimulatedUnit(3, "RM4010 V4.26")
             Ui.Run(
                 Sub()
-                    SavePort(3)
                     Dim dialogShown = False
                     Ui.WhenShown(Of frmComms)(Sub(dialog) dialogShown = True)
-                    Dim main = Ui.StartProgram()
+                    Dim main = Ui.StartOnSavedPort(3)
                     Assert.False(dialogShown)
                     Assert.EndsWith("on COM3", main.Text)
                     Assert.Equal("RM4010", globals.device.unitType)
@@ -69,10 +52,9 @@ Public Class ConnectTests
         Using unit As New SimulatedUnit(3, "RM4010 V4.26")
             Ui.Run(
                 Sub()
-                    SavePort(3)
-                    Dim main = Ui.StartProgram()
+                    Dim main = Ui.StartOnSavedPort(3)
                     ' the unit's serial number changes behind the program's back
-                    Assert.Equal("OK", globals.device.doTxRx(main.bhPort, "cs 100999"))
+                    Assert.Equal("OK", Ui.UnitHolds(main, "cs 100999"))
                     main.mnuReadUnitSettings.PerformClick()
                     Assert.Equal("100999", globals.device.serialNumber.ToString())
                     Assert.EndsWith("on COM3", main.Text)
@@ -85,10 +67,9 @@ Public Class ConnectTests
         Using rm As New SimulatedUnit(3, "RM4010 V4.26"), sdt As New SimulatedUnit(4, "SDT16-SAT V2.20")
             Ui.Run(
                 Sub()
-                    SavePort(3)
-                    Dim main = Ui.StartProgram()
+                    Dim main = Ui.StartOnSavedPort(3)
                     Assert.Equal("RM4010", globals.device.unitType)
-                    WhenFindDevicesListsPick("COM4")
+                    Ui.WhenFindDevicesListsPick("COM4")
                     Dim lastPanel = main.myctlRSSIpanel
                     main.mnuSerialPort.PerformClick()
                     ' a unit switch leaves the last signal panel polling; it is stopped here
@@ -106,12 +87,11 @@ Public Class ConnectTests
         Using unit As New SimulatedUnit(3, "RM4010 V4.26")
             Ui.Run(
                 Sub()
-                    SavePort(3)
-                    Dim main = Ui.StartProgram()
+                    Dim main = Ui.StartOnSavedPort(3)
                     ' the unit's clock, power and GPS change; the poll picks them up
-                    globals.device.doTxRx(main.bhPort, "st 01 02 03")
-                    globals.device.doTxRx(main.bhPort, "MV 11.10 12.20 13.30")
-                    globals.device.doTxRx(main.bhPort, "GS GPS fix 3D ant 1 sats 3 pos el/lon/lat 100.0 -70.5000 41.2500")
+                    Ui.UnitHolds(main, "st 01 02 03")
+                    Ui.UnitHolds(main, "MV 11.10 12.20 13.30")
+                    Ui.UnitHolds(main, "GS GPS fix 3D ant 1 sats 3 pos el/lon/lat 100.0 -70.5000 41.2500")
                     main.tmrMain.Interval = 200
                     Dim gps = main.tblLayoutRight.Controls("ctlGPS").Controls("grpGPS")
                     Ui.WaitUntil(Function() gps.Controls("lblSatellites").Text.EndsWith(": 3"))
@@ -132,8 +112,7 @@ Public Class ConnectTests
         Using unit As New SimulatedUnit(3, gv)
             Ui.Run(
                 Sub()
-                    SavePort(3)
-                    Dim main = Ui.StartProgram()
+                    Dim main = Ui.StartOnSavedPort(3)
                     Assert.Equal(code, globals.device.BHUnitCode)
                     Assert.Equal(radio, globals.device.radio.radioType)
                     Assert.Contains(channels, Panels(main))
@@ -150,7 +129,6 @@ Public Class ConnectTests
         Using unit As New SimulatedUnit(3, "APM4 V1.00")
             Ui.Run(
                 Sub()
-                    SavePort(3)
                     Dim offered As String = Nothing
                     Ui.WhenShown(Of frmComms)(
                         Sub(dialog)
@@ -158,7 +136,7 @@ Public Class ConnectTests
                             dialog.btnButton.PerformClick()
                         End Sub,
                         Function(dialog) dialog.btnButton.Text = "Quit")
-                    Dim main = Ui.StartProgram()
+                    Dim main = Ui.StartOnSavedPort(3)
                     Assert.Contains("No Supported units", offered)
                     Assert.Equal(0, CInt(globals.sPort))
                     Assert.Empty(Panels(main))
@@ -171,8 +149,7 @@ Public Class ConnectTests
         Using unit As New SimulatedUnit(3, "RM4010 V4.26")
             Ui.Run(
                 Sub()
-                    SavePort(3)
-                    Ui.StartProgram()
+                    Ui.StartOnSavedPort(3)
                 End Sub)
         End Using
         Using unit As New SimulatedUnit(3, "APM4 V1.00")

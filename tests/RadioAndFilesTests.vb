@@ -11,15 +11,8 @@ Public Class RadioAndFilesTests
 
     Private Shared Function StartOnSavedPort(port As Byte) As configTool
         Directory.CreateDirectory(saveFolder)
-        With MySettings.Default
-            .RememberLastPort = True : .SavedPort = port : .SavedSerialProtocol = 1 : .savedBaud = 9600
-            .ConfigFileSavePath = saveFolder
-        End With
-        Return Ui.StartProgram()
-    End Function
-
-    Private Shared Function UnitHolds(main As configTool, command As String) As String
-        Return globals.device.doTxRx(main.bhPort, command)
+        MySettings.Default.ConfigFileSavePath = saveFolder
+        Return Ui.StartOnSavedPort(port)
     End Function
 
     <Fact>
@@ -30,7 +23,7 @@ Public Class RadioAndFilesTests
                     Dim main = StartOnSavedPort(3)
                     Assert.Equal(System.Drawing.Color.Lime, main.myctlRSSIpanel.barRSSI.BackColor)
                     main.NoSatelliteSignalMessage = False
-                    UnitHolds(main, "gr 5")
+                    Ui.UnitHolds(main, "gr 5")
                     main.myctlRSSIpanel.tmrAutoUpdate.Interval = 100
                     Ui.WaitUntil(Function() System.Windows.Forms.Application.OpenForms.OfType(Of frm3011SatSignal).Any(), 90)
                     Assert.Equal(System.Drawing.Color.Red, main.myctlRSSIpanel.barRSSI.BackColor)
@@ -63,7 +56,7 @@ Public Class RadioAndFilesTests
                             f.cmdSave.PerformClick()
                         End Sub)
                     Ui.ClickLink(main.myctlRSSIpanel.lnkChangeCommsSettings)
-                    Assert.Equal("120", UnitHolds(main, "gw"))
+                    Assert.Equal("120", Ui.UnitHolds(main, "gw"))
                 End Sub)
         End Using
     End Sub
@@ -101,8 +94,8 @@ Public Class RadioAndFilesTests
                             f.btnSaveSim.PerformClick()
                         End Sub)
                     Ui.ClickLink(main.myctlRSSIpanel.pnlCommsSettings.Controls.OfType(Of ctlCommsGSMSettings).Single().lnkSim)
-                    Assert.NotEqual("41080115", UnitHolds(main, "rd"))
-                    Assert.Equal(UnitHolds(main, "rd"), globals.device.radio.gsmReportDestination)
+                    Assert.NotEqual("41080115", Ui.UnitHolds(main, "rd"))
+                    Assert.Equal(Ui.UnitHolds(main, "rd"), globals.device.radio.gsmReportDestination)
                 End Sub)
         End Using
     End Sub
@@ -127,7 +120,7 @@ Public Class RadioAndFilesTests
             Ui.Run(
                 Sub()
                     Dim main = StartOnSavedPort(3)
-                    UnitHolds(main, "rt 05 15 00 720")
+                    Ui.UnitHolds(main, "rt 05 15 00 720")
                     main.mnuReadUnitSettings.PerformClick()
                     Dim template = Path.Combine(saveFolder, "RM4010_SAT.bht")
                     If File.Exists(template) Then File.Delete(template)
@@ -135,22 +128,17 @@ Public Class RadioAndFilesTests
                     main.mnuSaveTemplate.PerformClick()
                     Assert.StartsWith("RM4010, SAT, 37", File.ReadLines(template).First())
 
-                    Dim pick = Sub(port As String) Ui.WhenShown(Of frmComms)(
-                        Sub(dialog)
-                            dialog.cmbPorts.SelectedIndex = dialog.cmbPorts.Items.Cast(Of String).ToList().FindIndex(Function(item) item.StartsWith(port & ":"))
-                            dialog.btnButton.PerformClick()
-                        End Sub, Function(dialog) dialog.btnButton.Text = "Select")
                     ' a unit switch leaves the last signal panel polling; it is stopped when the test ends
                     Dim panels As New List(Of ctlRSSIpanel) From {main.myctlRSSIpanel}
-                    pick("COM4")
+                    Ui.WhenFindDevicesListsPick("COM4")
                     main.mnuSerialPort.PerformClick()
                     panels.Add(main.myctlRSSIpanel)
-                    Assert.Equal("06:00:00 1440", UnitHolds(main, "rt"))
+                    Assert.Equal("06:00:00 1440", Ui.UnitHolds(main, "rt"))
                     Ui.WhenShown(Of Form)(Sub(dialog) Ui.Press(dialog, "Open"), Function(f) f.Text = "Open Template")
                     main.mnuLoadTemplate.PerformClick()
-                    Assert.Equal("05 15 00 720", UnitHolds(main, "rt"))
+                    Assert.Equal("05 15 00 720", Ui.UnitHolds(main, "rt"))
 
-                    pick("COM5")
+                    Ui.WhenFindDevicesListsPick("COM5")
                     main.mnuSerialPort.PerformClick()
                     Dim refusal As String = Nothing
                     Ui.WhenShown(Of Form)(
@@ -174,7 +162,7 @@ Public Class RadioAndFilesTests
                         End Sub, Function(f) f.Text = "Open Template")
                     main.mnuLoadTemplate.PerformClick()
                     Assert.Contains("not compatible", refusal)
-                    Assert.Equal("06:00:00 1440", UnitHolds(main, "rt"))
+                    Assert.Equal("06:00:00 1440", Ui.UnitHolds(main, "rt"))
                     panels.ForEach(Sub(p) p.EndUpdates())
                 End Sub)
         End Using
@@ -188,7 +176,7 @@ Public Class RadioAndFilesTests
                     MySettings.Default.SerialLog = True
                     Try
                         Dim main = StartOnSavedPort(3)
-                        UnitHolds(main, "cs")
+                        Ui.UnitHolds(main, "cs")
                     Finally
                         MySettings.Default.SerialLog = False
                     End Try

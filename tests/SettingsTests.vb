@@ -6,19 +6,6 @@ Imports UniversalConfigTool.My
 ''' </summary>
 Public Class SettingsTests
 
-    ''' <summary>Starts the program on the unit at COM3 (saved port), as the next start does.</summary>
-    Private Shared Function StartOnCom3() As configTool
-        With MySettings.Default
-            .RememberLastPort = True : .SavedPort = 3 : .SavedSerialProtocol = 1 : .savedBaud = 9600
-        End With
-        Return Ui.StartProgram()
-    End Function
-
-    ''' <summary>What the unit now holds for a read command.</summary>
-    Private Shared Function UnitHolds(main As configTool, command As String) As String
-        Return globals.device.doTxRx(main.bhPort, command)
-    End Function
-
     Private Shared Function Panel(Of T As Control)(main As configTool) As T
         Return main.tblLayoutLeft.Controls.Cast(Of Control).Concat(main.tblLayoutRight.Controls.Cast(Of Control)).OfType(Of T).Single()
     End Function
@@ -28,7 +15,7 @@ Public Class SettingsTests
         Using unit As New SimulatedUnit(3, "RM4010 V4.26")
             Ui.Run(
                 Sub()
-                    Dim main = StartOnCom3()
+                    Dim main = Ui.StartOnSavedPort(3)
                     Ui.WhenShown(Of frm_Clock)(
                         Sub(f)
                             f.dtControllerClock.Value = Date.Today.AddHours(7).AddMinutes(8)
@@ -36,8 +23,8 @@ Public Class SettingsTests
                             f.cmdSave.PerformClick()
                         End Sub)
                     main.mnuClock.PerformClick()
-                    Assert.StartsWith("07:08", UnitHolds(main, "st"))
-                    Assert.Equal("-5", UnitHolds(main, "uo"))
+                    Assert.StartsWith("07:08", Ui.UnitHolds(main, "st"))
+                    Assert.Equal("-5", Ui.UnitHolds(main, "uo"))
                     Assert.Equal("07:08", Panel(Of ctlUnitConfiguration)(main).lblClock.Text)
                 End Sub)
         End Using
@@ -48,7 +35,7 @@ Public Class SettingsTests
         Using unit As New SimulatedUnit(3, "AMR6-ORB V1.20")
             Ui.Run(
                 Sub()
-                    Dim main = StartOnCom3()
+                    Dim main = Ui.StartOnSavedPort(3)
                     Ui.WhenShown(Of frm_TransmitTime)(
                         Sub(f)
                             f.dtReportTime.Value = Date.Today.AddHours(9).AddMinutes(30)
@@ -57,8 +44,8 @@ Public Class SettingsTests
                             f.cmdSave.PerformClick()
                         End Sub)
                     Ui.ClickLink(Panel(Of ctlUnitConfiguration)(main).lnkChangeTransmit)
-                    Assert.Equal("09 30 00 720", UnitHolds(main, "rt"))
-                    Assert.Equal("23 00 00", UnitHolds(main, "ct 1"))
+                    Assert.Equal("09 30 00 720", Ui.UnitHolds(main, "rt"))
+                    Assert.Equal("23 00 00", Ui.UnitHolds(main, "ct 1"))
                     Assert.Equal("09:30:00", Panel(Of ctlUnitConfiguration)(main).lblTransmitTime.Text)
                 End Sub)
         End Using
@@ -69,7 +56,7 @@ Public Class SettingsTests
         Using unit As New SimulatedUnit(3, "RM4010 V4.26")
             Ui.Run(
                 Sub()
-                    Dim main = StartOnCom3()
+                    Dim main = Ui.StartOnSavedPort(3)
                     Ui.WhenShown(Of frm_Battery)(
                         Sub(f)
                             f.dtInstallDate.Value = New Date(2024, 7, 1)
@@ -77,8 +64,8 @@ Public Class SettingsTests
                             f.cmdSave.PerformClick()
                         End Sub)
                     Ui.ClickLink(Panel(Of ctlRM4010Voltage)(main).lnkRM4010Voltage)
-                    Assert.Equal("1 07/01/2024 12.6V", UnitHolds(main, "bi"))
-                    Assert.Equal("7 10 5 1440", UnitHolds(main, "AF"))
+                    Assert.Equal("1 07/01/2024 12.6V", Ui.UnitHolds(main, "bi"))
+                    Assert.Equal("7 10 5 1440", Ui.UnitHolds(main, "AF"))
                     Assert.Equal(7, globals.device.APMFailTime)
                 End Sub)
         End Using
@@ -89,7 +76,7 @@ Public Class SettingsTests
         Using unit As New SimulatedUnit(3, "SDT16-SAT V2.20")
             Ui.Run(
                 Sub()
-                    Dim main = StartOnCom3()
+                    Dim main = Ui.StartOnSavedPort(3)
                     Dim refusal As String = Nothing
                     Ui.WhenMessageBox(
                         Sub(box)
@@ -104,7 +91,7 @@ Public Class SettingsTests
                         End Sub)
                     main.mnuModbusPort.PerformClick()
                     Assert.Equal("Unit Id should be 1-255", refusal)
-                    Assert.Equal("1", UnitHolds(main, "mu"))
+                    Assert.Equal("1", Ui.UnitHolds(main, "mu"))
 
                     Ui.WhenShown(Of frm_Modbus_Baud)(
                         Sub(f)
@@ -114,9 +101,9 @@ Public Class SettingsTests
                             f.cmdSave.PerformClick()
                         End Sub)
                     main.mnuModbusPort.PerformClick()
-                    Assert.Equal("A", UnitHolds(main, "mp"))
-                    Assert.StartsWith("4800 N 8 1", UnitHolds(main, "mx"))
-                    Assert.Equal("7", UnitHolds(main, "mu"))
+                    Assert.Equal("A", Ui.UnitHolds(main, "mp"))
+                    Assert.StartsWith("4800 N 8 1", Ui.UnitHolds(main, "mx"))
+                    Assert.Equal("7", Ui.UnitHolds(main, "mu"))
                     Assert.Equal("ASCII", main.myctlConfigurationSDT.lblProtocol.Text)
                     Assert.Equal("4800 N 8 1", main.myctlConfigurationSDT.lblBaudRate.Text)
                     Assert.Equal("7", main.myctlConfigurationSDT.lblUnitID.Text)
@@ -129,7 +116,7 @@ Public Class SettingsTests
         Using unit As New SimulatedUnit(3, "SDT16-SAT V2.20")
             Ui.Run(
                 Sub()
-                    Dim main = StartOnCom3()
+                    Dim main = Ui.StartOnSavedPort(3)
                     Dim refusal As String = Nothing
                     Ui.WhenShown(Of frm_SDT_AlarmDelay)(
                         Sub(f)
@@ -141,7 +128,7 @@ Public Class SettingsTests
                         End Sub)
                     main.mnuModbusAlarmDelay.PerformClick()
                     Assert.StartsWith("Whole number between 0 and 86400 required.", refusal)
-                    Assert.Equal("600", UnitHolds(main, "ma"))
+                    Assert.Equal("600", Ui.UnitHolds(main, "ma"))
                     Assert.Equal("600", main.myctlConfigurationSDT.lblAlarmDelay.Text)
                 End Sub)
         End Using
@@ -151,7 +138,7 @@ Public Class SettingsTests
         Using unit As New SimulatedUnit(3, "SDT16-SAT V2.20")
             Ui.Run(
                 Sub()
-                    Dim main = StartOnCom3()
+                    Dim main = Ui.StartOnSavedPort(3)
                     Ui.WhenShown(Of frm_SDT_TriggerSettings)(
                         Sub(f)
                             f.rbHigh.Checked = True
@@ -160,8 +147,8 @@ Public Class SettingsTests
                             f.cmdSave.PerformClick()
                         End Sub)
                     Ui.ClickLink(main.myctlChannelInformationSDT.lnkChangeInputSettingsgs)
-                    Assert.Equal("H", UnitHolds(main, "mc"))
-                    Assert.Equal("40", UnitHolds(main, "db"))
+                    Assert.Equal("H", Ui.UnitHolds(main, "mc"))
+                    Assert.Equal("40", Ui.UnitHolds(main, "db"))
                     Assert.Equal("H", globals.device.modbus.AlarmInputCondition)
                 End Sub)
         End Using
@@ -174,7 +161,7 @@ Public Class SettingsTests
         Using unit As New SimulatedUnit(3, gv)
             Ui.Run(
                 Sub()
-                    Dim main = StartOnCom3()
+                    Dim main = Ui.StartOnSavedPort(3)
                     main.myctlChannelInformationSDT.btnReadNow.PerformClick()
                     Assert.Equal("1234", main.myctlChannelsSDT(0).lblReading.Text)
                     Assert.Equal("1234", globals.device.modbus.Registers(0).RegReading)
@@ -187,7 +174,7 @@ Public Class SettingsTests
         Using unit As New SimulatedUnit(3, "AMR6-ORB V1.20")
             Ui.Run(
                 Sub()
-                    Dim main = StartOnCom3()
+                    Dim main = Ui.StartOnSavedPort(3)
                     Ui.WhenShown(Of frm_AMR6_ChannelConfig)(
                         Sub(f)
                             f.nmRead_3.Value = 2
@@ -197,8 +184,8 @@ Public Class SettingsTests
                             f.cmdSave.PerformClick()
                         End Sub)
                     main.mnuMeterSetup.PerformClick()
-                    Assert.Equal("1 2345", UnitHolds(main, "sa 1"))
-                    Assert.Equal("1 10 3", UnitHolds(main, "ac 1"))
+                    Assert.Equal("1 2345", Ui.UnitHolds(main, "sa 1"))
+                    Assert.Equal("1 10 3", Ui.UnitHolds(main, "ac 1"))
                     Assert.Equal("2345", main.myctlChannelAMR.lblReading.Text)
                 End Sub)
         End Using
@@ -209,8 +196,8 @@ Public Class SettingsTests
         Using unit As New SimulatedUnit(3, "RM1040 V1.10")
             Ui.Run(
                 Sub()
-                    Dim main = StartOnCom3()
-                    UnitHolds(main, "sa 5000")
+                    Dim main = Ui.StartOnSavedPort(3)
+                    Ui.UnitHolds(main, "sa 5000")
                     main.myctlChannelAMR.btnReadNow.PerformClick()
                     Assert.Equal("5000", main.myctlChannelAMR.lblReading.Text)
                 End Sub)
@@ -222,9 +209,9 @@ Public Class SettingsTests
         Using unit As New SimulatedUnit(3, "RM4010 V4.26")
             Ui.Run(
                 Sub()
-                    Dim main = StartOnCom3()
+                    Dim main = Ui.StartOnSavedPort(3)
                     Assert.Equal("HI", main.myctlChannelsAPM(4).lblInput.Text)
-                    UnitHolds(main, "gi 5 LOW LO")
+                    Ui.UnitHolds(main, "gi 5 LOW LO")
                     main.myctlChannelInformationAPM.btnReadNow.PerformClick()
                     Assert.Equal("LO", main.myctlChannelsAPM(4).lblInput.Text)
                 End Sub)
@@ -235,7 +222,7 @@ Public Class SettingsTests
         Using unit As New SimulatedUnit(3, "SDT16-SAT V2.20")
             Ui.Run(
                 Sub()
-                    Dim main = StartOnCom3()
+                    Dim main = Ui.StartOnSavedPort(3)
                     Dim refusal As String = Nothing
                     Ui.WhenShown(Of frm_SDT_ChannelConfig)(
                         Sub(f)
@@ -248,14 +235,14 @@ Public Class SettingsTests
                         End Sub)
                     Ui.ClickLink(main.myctlChannelsSDT(2).lnkChannelSettings)
                     Assert.NotEmpty(refusal)
-                    Dim mapped = UnitHolds(main, "ms 3").Split(" "c)
+                    Dim mapped = Ui.UnitHolds(main, "ms 3").Split(" "c)
                     Assert.Equal("3", mapped(0))
                     Assert.Equal("40010", mapped(1))
                     Assert.True(globals.device.modbus.Registers(2).mapped)
 
                     Ui.WhenShown(Of frm_SDT_ChannelConfig)(Sub(f) f.cmdUnmap.PerformClick())
                     Ui.ClickLink(main.myctlChannelsSDT(0).lnkChannelSettings)
-                    Assert.Equal("1 0 0 0 0", UnitHolds(main, "ms 1"))
+                    Assert.Equal("1 0 0 0 0", Ui.UnitHolds(main, "ms 1"))
                 End Sub)
         End Using
     End Sub
@@ -265,7 +252,7 @@ Public Class SettingsTests
         Using unit As New SimulatedUnit(3, "RM4010 V4.26")
             Ui.Run(
                 Sub()
-                    Dim main = StartOnCom3()
+                    Dim main = Ui.StartOnSavedPort(3)
                     Dim refusal As String = Nothing
                     Ui.WhenShown(Of frm_APM_ChannelConfig)(
                         Sub(f)
@@ -279,7 +266,7 @@ Public Class SettingsTests
                         End Sub)
                     main.myctlChannelsAPM(4).cmdChannel.PerformClick()
                     Assert.Equal("The Debounce Filter value must be a number.", refusal)
-                    Assert.Equal("5 1 90 300 60", UnitHolds(main, "cc 5"))
+                    Assert.Equal("5 1 90 300 60", Ui.UnitHolds(main, "cc 5"))
 
                     Ui.WhenShown(Of frm_APM_ChannelConfig)(
                         Sub(f)
@@ -287,7 +274,7 @@ Public Class SettingsTests
                             f.cmdSave.PerformClick()
                         End Sub)
                     main.myctlChannelsAPM(4).cmdChannel.PerformClick()
-                    Assert.Equal("5 1 90 1920 60", UnitHolds(main, "cc 5")) ' 120 s in 1/16 s
+                    Assert.Equal("5 1 90 1920 60", Ui.UnitHolds(main, "cc 5")) ' 120 s in 1/16 s
 
                     Ui.WhenShown(Of frm_APM_ChannelConfig)(
                         Sub(f)
@@ -296,7 +283,7 @@ Public Class SettingsTests
                             f.cmdDone.PerformClick()
                         End Sub)
                     main.myctlChannelsAPM(4).cmdChannel.PerformClick()
-                    Assert.StartsWith("5 0 ", UnitHolds(main, "cc 5"))
+                    Assert.StartsWith("5 0 ", Ui.UnitHolds(main, "cc 5"))
                 End Sub)
         End Using
     End Sub
@@ -305,7 +292,7 @@ Public Class SettingsTests
         Using unit As New SimulatedUnit(3, "RM4010 V4.26")
             Ui.Run(
                 Sub()
-                    Dim main = StartOnCom3()
+                    Dim main = Ui.StartOnSavedPort(3)
                     Ui.WhenShown(Of frm_APM_ChannelConfig)(
                         Sub(f)
                             f.txtEngUnitsMax.Text = "200"
@@ -313,7 +300,7 @@ Public Class SettingsTests
                             f.cmdSave.PerformClick()
                         End Sub)
                     main.myctlChannelsAPM(0).cmdChannel.PerformClick()
-                    Dim scaling = UnitHolds(main, "ss 1").Split(" "c)
+                    Dim scaling = Ui.UnitHolds(main, "ss 1").Split(" "c)
                     Assert.Equal(200, Val(scaling(3)))
                     Assert.Equal("BAR", scaling(5))
 
@@ -323,7 +310,7 @@ Public Class SettingsTests
                             f.cmdSave.PerformClick()
                         End Sub)
                     main.myctlChannelsAPM(4).cmdChannel.PerformClick()
-                    Assert.Equal("4321", UnitHolds(main, "ac").Split(" "c)(1))
+                    Assert.Equal("4321", Ui.UnitHolds(main, "ac").Split(" "c)(1))
                 End Sub)
         End Using
     End Sub
@@ -333,7 +320,7 @@ Public Class SettingsTests
         Using unit As New SimulatedUnit(3, "RM4010 V4.26")
             Ui.Run(
                 Sub()
-                    Dim main = StartOnCom3()
+                    Dim main = Ui.StartOnSavedPort(3)
                     Dim link = Panel(Of ctlUnitConfiguration)(main).pnlConfiguration.Controls.OfType(Of ctlRM4010Information).Single().lnkChangeInterruptSettings
                     Dim verdict As String = Nothing
                     Ui.WhenShown(Of frm_RM4010InterrupterSettings)(
@@ -353,7 +340,7 @@ Public Class SettingsTests
                         End Sub)
                     Ui.ClickLink(link)
                     Assert.Equal("Interruption Verification Passed.", verdict)
-                    Assert.Equal("0", UnitHolds(main, "i0"))
+                    Assert.Equal("0", Ui.UnitHolds(main, "i0"))
 
                     Dim refusal As String = Nothing
                     Ui.WhenShown(Of frm_RM4010InterrupterSettings)(
@@ -373,9 +360,9 @@ Public Class SettingsTests
                             f.Close()
                         End Sub)
                     Ui.ClickLink(link)
-                    Assert.Equal("25 10", UnitHolds(main, "i1"))
+                    Assert.Equal("25 10", Ui.UnitHolds(main, "i1"))
                     Assert.StartsWith("Start Time must be earlier than Stop Time", refusal)
-                    Assert.Equal("0", UnitHolds(main, "i0"))
+                    Assert.Equal("0", Ui.UnitHolds(main, "i0"))
                 End Sub)
         End Using
     End Sub
@@ -384,10 +371,10 @@ Public Class SettingsTests
         Using unit As New SimulatedUnit(3, "SDT16-SAT V2.20")
             Ui.Run(
                 Sub()
-                    Dim main = StartOnCom3()
+                    Dim main = Ui.StartOnSavedPort(3)
                     Assert.False(globals.device.modbus.saveAlarmDelay(main.bhPort, 90000))
                     Assert.True(globals.device.modbus.saveAlarmDelay(main.bhPort, 45))
-                    Assert.Equal("45", UnitHolds(main, "ma"))
+                    Assert.Equal("45", Ui.UnitHolds(main, "ma"))
                 End Sub)
         End Using
         Assert.Equal(4, IO.File.ReadAllLines("unit-COM3.log").Count(Function(l) l = "> ma 90000"))

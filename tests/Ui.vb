@@ -87,6 +87,29 @@ Public NotInheritable Class Ui
         Return MainForm
     End Function
 
+    ''' <summary>Starts the program on the unit at a saved port, as the next start after choosing it does.</summary>
+    Public Shared Function StartOnSavedPort(port As Byte) As configTool
+        With UniversalConfigTool.My.MySettings.Default
+            .RememberLastPort = True : .SavedPort = port : .SavedSerialProtocol = 1 : .savedBaud = 9600
+        End With
+        Return StartProgram()
+    End Function
+
+    ''' <summary>What the unit now holds for a read command (or its answer to a write).</summary>
+    Public Shared Function UnitHolds(main As configTool, command As String) As String
+        Return globals.device.doTxRx(main.bhPort, command)
+    End Function
+
+    ''' <summary>Picks the listed unit on the port in the Find Devices dialog, as a user does.</summary>
+    Public Shared Sub WhenFindDevicesListsPick(port As String)
+        WhenShown(Of frmComms)(
+            Sub(dialog)
+                dialog.cmbPorts.SelectedIndex = dialog.cmbPorts.Items.Cast(Of String).ToList().FindIndex(Function(item) item.StartsWith(port & ":"))
+                dialog.btnButton.PerformClick()
+            End Sub,
+            Function(dialog) dialog.btnButton.Text = "Select")
+    End Sub
+
     ''' <summary>
     ''' Lets the last run go, as its closing does (without ending the test's UI loop): its timers
     ''' stop polling, its ports close and the other windows close.

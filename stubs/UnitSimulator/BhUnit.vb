@@ -33,17 +33,17 @@ Public Class BhUnit
 
     ''' <summary>Family and radio of a hardware name, as the program tells them apart.</summary>
     Private Shared Sub Classify(name As String, ByRef family As String, ByRef radio As String)
-        Dim byName = Function(sat As Boolean) As String
+        Dim byName = Function() As String
                          If name.Contains("ORB") Then Return "ORB"
                          If name.Contains("GSM") Then Return "GSM"
-                         If name.Contains("SAT") OrElse sat Then Return "SAT"
+                         If name.Contains("SAT") Then Return "SAT"
                          Return "AER"
                      End Function
         Select Case True
             Case name.Contains("ICP+")
                 Return
             Case name.StartsWith("AMR6")
-                family = "AMR" : radio = byName(False)
+                family = "AMR" : radio = byName()
             Case name = "RM1010"
                 family = "AMR" : radio = "SAT"
             Case name = "RM1020"
@@ -55,11 +55,11 @@ Public Class BhUnit
             Case name.StartsWith("RM20")
                 family = "APM" : radio = If(name = "RM2020", "ORB", If(name = "RM2040", "GSM", "SAT"))
             Case name.StartsWith("APM") OrElse name.Contains("4AM") OrElse name.Contains("R03")
-                family = "APM" : radio = If(name.Contains("CPG") OrElse name.Contains("RECT"), "SAT", byName(False))
+                family = "APM" : radio = If(name.Contains("CPG") OrElse name.Contains("RECT"), "SAT", byName())
             Case name.StartsWith("RM30")
                 family = "SDT" : radio = If(name = "RM3020", "ORB", If(name = "RM3040", "GSM", "SAT"))
             Case name.StartsWith("SDT")
-                family = "SDT" : radio = byName(False)
+                family = "SDT" : radio = byName()
         End Select
     End Sub
 
