@@ -132,12 +132,13 @@ Public Class RadioAndFilesTests
                     Dim panels As New List(Of ctlRSSIpanel) From {main.myctlRSSIpanel}
                     Ui.WhenFindDevicesListsPick("COM4")
                     main.mnuSerialPort.PerformClick()
-                    panels.Add(main.myctlRSSIpanel)
                     Assert.Equal("06:00:00 1440", Ui.UnitHolds(main, "rt"))
                     Ui.WhenShown(Of Form)(Sub(dialog) Ui.Press(dialog, "Open"), Function(f) f.Text = "Open Template")
                     main.mnuLoadTemplate.PerformClick()
                     Assert.Equal("05 15 00 720", Ui.UnitHolds(main, "rt"))
 
+                    ' loading the template built new panels; those are the ones the next switch leaves
+                    panels.Add(main.myctlRSSIpanel)
                     Ui.WhenFindDevicesListsPick("COM5")
                     main.mnuSerialPort.PerformClick()
                     Dim refusal As String = Nothing

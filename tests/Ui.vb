@@ -7,6 +7,7 @@ Imports System.Threading
 ''' </summary>
 Public NotInheritable Class Ui
     Private Shared invoker As Control
+    Private Shared ending As Boolean
 
     Friend Shared Sub EnsureStarted()
         If invoker IsNot Nothing Then Return
@@ -21,12 +22,26 @@ Public NotInheritable Class Ui
                 ready.Set()
                 Do
                     System.Windows.Forms.Application.Run()
-                Loop
+                Loop Until ending
             End Sub)
         t.IsBackground = True
         t.SetApartmentState(ApartmentState.STA)
         t.Start()
         ready.WaitOne()
+        ' at exit the UI thread is ended here, with its windows disposed, rather than aborted in
+        ' the middle of a paint (which Mono reports as a failure of the whole run)
+        AddHandler AppDomain.CurrentDomain.ProcessExit,
+            Sub()
+                Run(Sub()
+                        ending = True
+                        StopProgram()
+                        For Each form In System.Windows.Forms.Application.OpenForms.Cast(Of Form)().ToList()
+                            form.Dispose()
+                        Next
+                        System.Windows.Forms.Application.ExitThread()
+                    End Sub)
+                t.Join(5000)
+            End Sub
     End Sub
 
     ''' <summary>Runs the action on the UI thread and rethrows what it threw.</summary>
