@@ -44,4 +44,27 @@ Public Class StartTests
                 Assert.Equal(info.Title & " Version " & info.Version.ToString(), shown)
             End Sub)
     End Sub
+
+    <Fact>
+    Public Sub J48_MfgArgumentOpensTheManufacturingScreenAtStart()
+        Ui.Run(
+            Sub()
+                ' the program started as "UniversalConfigTool.exe mfg" (My.Application is the UI thread's own)
+                Dim commandLine = GetType(Microsoft.VisualBasic.ApplicationServices.ConsoleApplicationBase).GetProperty("InternalCommandLine", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                commandLine.SetValue(UniversalConfigTool.My.MyProject.Application, New ObjectModel.ReadOnlyCollection(Of String)({"mfg"}))
+                Try
+                    Ui.WhenShown(Of frmComms)(Sub(dialog) dialog.btnButton.PerformClick(), Function(dialog) dialog.btnButton.Text = "Quit")
+                    Dim shown = False
+                    Ui.WhenShown(Of frmICPManufacturing)(
+                        Sub(screen)
+                            shown = True
+                            screen.Close()
+                        End Sub)
+                    Ui.StartProgram()
+                    Assert.True(shown)
+                Finally
+                    commandLine.SetValue(UniversalConfigTool.My.MyProject.Application, New ObjectModel.ReadOnlyCollection(Of String)({}))
+                End Try
+            End Sub)
+    End Sub
 End Class
