@@ -38,15 +38,15 @@ Public Class bhOrbCommand
             Optional eDitmEthod As Object = Nothing, Optional ctrl As Control = Nothing)
 
         bIsReadOnly = isReadOnly
-        opcode = oPcode
-        offset = oFfset
+        Me.opcode = oPcode
+        Me.offset = oFfset
         response = getR
         sending = setS
-        code = cOde
-        description = dEscription
-        editDescription = eDitdEscription
-        mouseDescription = mOusedEscription
-        editMethod = eDitmEthod
+        Me.code = cOde
+        Me.description = dEscription
+        Me.editDescription = eDitdEscription
+        Me.mouseDescription = mOusedEscription
+        Me.editMethod = eDitmEthod
         control = ctrl
     End Sub
 

@@ -102,10 +102,13 @@ Public NotInheritable Class Ui
         Return MainForm
     End Function
 
-    ''' <summary>Starts the program on the unit at a saved port, as the next start after choosing it does.</summary>
-    Public Shared Function StartOnSavedPort(port As Byte) As configTool
+    ''' <summary>
+    ''' Starts the program on the unit at a saved port, as the next start after choosing it does
+    ''' (protocol 2 at 4800 baud is the ICP+).
+    ''' </summary>
+    Public Shared Function StartOnSavedPort(port As Byte, Optional protocol As Byte = 1, Optional baud As Integer = 9600) As configTool
         With UniversalConfigTool.My.MySettings.Default
-            .RememberLastPort = True : .SavedPort = port : .SavedSerialProtocol = 1 : .savedBaud = 9600
+            .RememberLastPort = True : .SavedPort = port : .SavedSerialProtocol = protocol : .savedBaud = baud
         End With
         Return StartProgram()
     End Function
