@@ -1488,8 +1488,9 @@ Public Class configTool
         request.ContentLength = byteArray.Length
         request.ContentType = "text/xml"
         '  Check response
-        Dim requestStream As Stream = request.GetRequestStream()
+        Dim requestStream As Stream = Nothing
         Try
+            requestStream = request.GetRequestStream()
             requestStream.Write(byteArray, 0, byteArray.Length)
             Dim response As HttpWebResponse = DirectCast(request.GetResponse(), HttpWebResponse)
 
@@ -1607,7 +1608,7 @@ Public Class configTool
         Dim fileExtension As String
         date1 = Date.Now.Date
         fileExtension = date1.ToString().Substring(0, Date.Now.Date.ToString().IndexOf(" "))
-        Dim lastSlash As Integer = cloudFile.LastIndexOf("\")
+        Dim lastSlash As Integer = cloudFile.LastIndexOf(IO.Path.DirectorySeparatorChar)
         Dim justPath As String = cloudFile.Substring(0, lastSlash + 1)
         Dim justFile As String = cloudFile.Substring(lastSlash + 1)
         Dim lastDot As Integer = justFile.LastIndexOf(".")
