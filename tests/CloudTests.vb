@@ -10,7 +10,6 @@ Imports UniversalConfigTool.My
 ''' </summary>
 Public Class CloudTests
 
-    Private Shared ReadOnly saveFolder As String = Path.Combine(Path.GetTempPath(), "uct-save-" & Guid.NewGuid().ToString("N"))
     Private Shared ReadOnly uploads As String = Path.Combine(Path.GetTempPath(), "uct-uploads-" & Guid.NewGuid().ToString("N"))
     Private Shared ReadOnly port As Integer = FreePort()
     Private Shared ReadOnly today As String = Date.Now.Date.ToString().Substring(0, Date.Now.Date.ToString().IndexOf(" ")).Replace("/", "_")
@@ -30,9 +29,7 @@ Public Class CloudTests
     End Function
 
     Private Shared Function StartOnSavedPort() As configTool
-        Directory.CreateDirectory(saveFolder)
         With MySettings.Default
-            .ConfigFileSavePath = saveFolder
             .Thunderhead = "True" : .IsCloudTestingMode = "True"
             .TestCloudURL = "http://127.0.0.1:" & port & "/UCTUpload/UploadService.svc/Upload"
         End With
@@ -41,12 +38,12 @@ Public Class CloudTests
 
     <Fact>
     Public Sub J41_UploadIsAccepted_AndWithTheServerDownTheDataIsKeptPending()
+        Dim saveFolder = Ui.NewSaveFolder()
         Using unit As New SimulatedUnit(3, "RM4010 V4.26")
             Ui.Run(
                 Sub()
                     Dim main = StartOnSavedPort()
                     Dim pending = Path.Combine(saveFolder, "RM4010_SAT.bhx")
-                    If File.Exists(pending) Then File.Delete(pending)
                     Dim said As New List(Of String)
                     Dim answerYes As Action(Of Form) = Sub(box)
                                                            said.Add(Ui.MessageText(box))
@@ -77,10 +74,7 @@ Public Class CloudTests
 
     <Fact>
     Public Sub J42_PendingFilesAreUploadedAtTheNextStartAndRenamed_AndARefusedOneStaysPending()
-        Directory.CreateDirectory(saveFolder)
-        For Each old In Directory.GetFiles(saveFolder, "*.bhx")
-            File.Delete(old)
-        Next
+        Dim saveFolder = Ui.NewSaveFolder()
         Dim good = Path.Combine(saveFolder, "RM4010_SAT.bhx"), bad = Path.Combine(saveFolder, "RM4011_SAT.bhx")
         File.WriteAllText(good, "<CloudTemplate><Template UnitType=""RM4010"" SerialNumber=""100234"" RadioType=""SAT"" ><Command><Value>rt 06:00:00 1440</Value></Command></Template></CloudTemplate>")
         File.WriteAllText(bad, "<CloudTemplate><Template UnitType=""RM4011""")

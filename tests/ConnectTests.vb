@@ -11,7 +11,7 @@ Public Class ConnectTests
     End Sub
 
     Private Shared Function Panels(main As configTool) As String()
-        Return main.tblLayoutLeft.Controls.Cast(Of Control).Concat(main.tblLayoutRight.Controls.Cast(Of Control)).Select(Function(c) c.GetType().Name).ToArray()
+        Return Ui.Panels(main).Select(Function(c) c.GetType().Name).ToArray()
     End Function
 
     <Fact>

@@ -1,5 +1,4 @@
 Imports System.IO
-Imports UniversalConfigTool.My
 
 ''' <summary>
 ''' File ▸ Exit (J46) and the ICP+ jobs that end the program (J33, J34). Closing the main window
@@ -9,13 +8,11 @@ Public Class ExitTests
 
     <Fact>
     Public Sub J46_ExitWritesTheCurrentSetupToTheEventLog()
-        Dim saveFolder = Path.Combine(Path.GetTempPath(), "uct-save-" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(saveFolder)
+        Dim saveFolder = Ui.NewSaveFolder()
         Dim log = Path.Combine(saveFolder, "100234.bhs")
         Using unit As New SimulatedUnit(3, "RM4010 V4.26")
             Ui.Run(
                 Sub()
-                    MySettings.Default.ConfigFileSavePath = saveFolder
                     Dim main = Ui.StartOnSavedPort(3)
                     Assert.False(File.Exists(log))
                     main.mnuFileExit.PerformClick()

@@ -43,7 +43,7 @@ Public Class IcpTests
                     main = Ui.StartProgram()
                     Assert.EndsWith("on COM4", main.Text)
                     Assert.Equal("ICP+", globals.device.unitType)
-                    Dim panels = main.tblLayoutLeft.Controls.Cast(Of Control).Concat(main.tblLayoutRight.Controls.Cast(Of Control)).Select(Function(c) c.GetType().Name).ToArray()
+                    Dim panels = Ui.Panels(main).Select(Function(c) c.GetType().Name).ToArray()
                     Assert.Contains("ctlChannelsICP", panels)
                     Assert.True(main.myctlInterrupterInformation.Visible)
                     Assert.Contains("ctlUnitConfiguration", panels)
@@ -220,11 +220,9 @@ Public Class IcpTests
 
     <Fact>
     Public Sub J37_J38_TemplateSavedFromTheIcpSetsItAgain()
-        Dim folder = Path.Combine(Path.GetTempPath(), "uct-save-" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(folder)
+        Dim folder = Ui.NewSaveFolder()
         Ui.Run(
             Sub()
-                MySettings.Default.ConfigFileSavePath = folder
                 Dim main = icp.Program()
                 globals.device.icp.icpCommands.parameterConvertAndSend(200, 16, 77)
                 IcpHolds(200, 16)

@@ -8,8 +8,6 @@ Imports UniversalConfigTool.My
 ''' </summary>
 Public Class OptionsAndLogTests
 
-    Private Shared ReadOnly saveFolder As String = Path.Combine(Path.GetTempPath(), "uct-save-" & Guid.NewGuid().ToString("N"))
-
     ''' <summary>The file name box of Mono's file dialog (it holds the dialog's *.bhs name), where a user types a name.</summary>
     Private Shared Function FileNameBox(dialog As Control) As ComboBox
         For Each child As Control In dialog.Controls
@@ -135,12 +133,11 @@ Public Class OptionsAndLogTests
 
     <Fact>
     Public Sub J35_EventLogOpensEditsAndSavesAs()
-        Directory.CreateDirectory(saveFolder)
+        Dim saveFolder = Ui.NewSaveFolder()
         Dim copy = Path.Combine(saveFolder, "copy.bhs")
         Using unit As New SimulatedUnit(3, "RM4010 V4.26")
             Ui.Run(
                 Sub()
-                    MySettings.Default.ConfigFileSavePath = saveFolder
                     Dim main = Ui.StartOnSavedPort(3)
                     Dim title As String = Nothing, first As String = Nothing, reopened As String = Nothing
                     Ui.WhenShown(Of frm_EventLog)(

@@ -7,11 +7,10 @@ Imports UniversalConfigTool.My
 ''' </summary>
 Public Class RadioAndFilesTests
 
-    Private Shared ReadOnly saveFolder As String = Path.Combine(Path.GetTempPath(), "uct-save-" & Guid.NewGuid().ToString("N"))
+    Private Shared saveFolder As String
 
     Private Shared Function StartOnSavedPort(port As Byte) As configTool
-        Directory.CreateDirectory(saveFolder)
-        MySettings.Default.ConfigFileSavePath = saveFolder
+        saveFolder = Ui.NewSaveFolder()
         Return Ui.StartOnSavedPort(port)
     End Function
 

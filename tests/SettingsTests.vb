@@ -7,7 +7,7 @@ Imports UniversalConfigTool.My
 Public Class SettingsTests
 
     Private Shared Function Panel(Of T As Control)(main As configTool) As T
-        Return main.tblLayoutLeft.Controls.Cast(Of Control).Concat(main.tblLayoutRight.Controls.Cast(Of Control)).OfType(Of T).Single()
+        Return Ui.Panels(main).OfType(Of T).Single()
     End Function
 
     <Fact>

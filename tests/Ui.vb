@@ -113,6 +113,19 @@ Public NotInheritable Class Ui
         Return StartProgram()
     End Function
 
+    ''' <summary>The panels the main window shows, in its left and right tables.</summary>
+    Public Shared Function Panels(main As configTool) As IEnumerable(Of Control)
+        Return main.tblLayoutLeft.Controls.Cast(Of Control).Concat(main.tblLayoutRight.Controls.Cast(Of Control))
+    End Function
+
+    ''' <summary>A fresh folder, made the program's save folder (Options' "Folder for Log files").</summary>
+    Public Shared Function NewSaveFolder() As String
+        Dim folder = IO.Path.Combine(IO.Path.GetTempPath(), "uct-save-" & Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(folder)
+        UniversalConfigTool.My.MySettings.Default.ConfigFileSavePath = folder
+        Return folder
+    End Function
+
     ''' <summary>What the unit now holds for a read command (or its answer to a write).</summary>
     Public Shared Function UnitHolds(main As configTool, command As String) As String
         Return globals.device.doTxRx(main.bhPort, command)

@@ -40,8 +40,6 @@ Public Class BhUnit
                          Return "AER"
                      End Function
         Select Case True
-            Case name.Contains("ICP+")
-                Return
             Case name.StartsWith("AMR6")
                 family = "AMR" : radio = byName()
             Case name = "RM1010"

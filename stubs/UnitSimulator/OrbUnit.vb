@@ -86,12 +86,6 @@ Public Class OrbUnit
         Hold(10, 12, SingleType, 12.5F)
     End Sub
 
-    ''' <summary>What the unit holds at op/off, as text (for the log and for tests).</summary>
-    Public Function Holds(op As Integer, off As Integer) As String
-        Dim held As KeyValuePair(Of Byte, Object) = Nothing
-        Return If(values.TryGetValue(op * 256 + off, held), CStr(held.Value), "")
-    End Function
-
     ''' <summary>
     ''' Takes received bytes and returns the reply frames (each to be written on its own), with a
     ''' line for the log about each request.
@@ -198,12 +192,12 @@ Public Class OrbUnit
         End Select
     End Function
 
-    ''' <summary>STATUS: state, diagnostics, MHA reference, satellites in view, no gateways, queues, GPS week and seconds, satellite counts.</summary>
+    ''' <summary>STATUS: state, diagnostics, MHA reference, satellites in view (0/15), no gateways, queues, GPS week and seconds, satellite counts.</summary>
     Private Function Status() As Byte()
         Dim since = DateTime.UtcNow - New DateTime(1980, 1, 6)
         Dim week = CInt(Math.Floor(since.TotalDays / 7))
         Dim seconds = CInt(since.TotalSeconds - week * 7 * 86400L)
-        Return {0, 0, 0, CByte(Holds(0, 15)), 0, 0, 0,
+        Return {0, 0, 0, CByte(values(15).Value), 0, 0, 0,
                 CByte(week And &HFF), CByte(week >> 8), CByte(seconds And &HFF), CByte((seconds >> 8) And &HFF), CByte(seconds >> 16),
                 30, 27, 0}
     End Function
