@@ -374,6 +374,7 @@ Public Class bhOrb
                 End If
                 orbPort.PortName = value
                 orbPort.Open()
+                tmrPort.Enabled = True
 
             Catch ex As Exception
                 orbPort.PortName = oldValue

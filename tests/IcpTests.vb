@@ -39,6 +39,10 @@ Public Class IcpTests
                     Dim main = Ui.StartProgram()
                     Assert.Equal(2, CInt(MySettings.Default.SavedSerialProtocol))
                     Assert.Equal(4800, CInt(MySettings.Default.savedBaud))
+                    ' the unit picked is read in this same start: serial number and firmware
+                    Dim information = Ui.Panels(main).OfType(Of ctlUnitInformation).Single()
+                    Assert.Equal("12345", information.lblSerialNo.Text)
+                    Assert.Equal("3.40", information.lblControllerRev.Text)
 
                     main = Ui.StartProgram()
                     Assert.EndsWith("on COM4", main.Text)
