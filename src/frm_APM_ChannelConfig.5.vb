@@ -36,11 +36,11 @@ Partial Public Class frm_APM_ChannelConfig
                         ' end. Example: range 0..100 gives low 1 and high 99.
                         strLoAlarm = Min + (Max - Min) * 0.01
                         txtAlarmLo.Text = strLoAlarm
-                        strHiDeadband = 0
+                        strLoDeadband = 0
                     End If
                     If chkTransmitHiAlarm.Checked = False Then
                         strHiAlarm = Max - (Max - Min) * 0.01
-                        strLoDeadband = 0
+                        strHiDeadband = 0
                         txtAlarmHi.Text = strHiAlarm
                     End If
 

@@ -316,6 +316,31 @@ Public Class SettingsTests
     End Sub
 
     <Fact>
+    Public Sub J19_ApmChannelDialogSendsTheLowDeadbandWhenOnlyTheLowAlarmIsTransmitted()
+        Using unit As New SimulatedUnit(3, "RM4010 V4.26")
+            Ui.Run(
+                Sub()
+                    Dim main = Ui.StartOnSavedPort(3)
+                    Ui.WhenShown(Of frm_APM_ChannelConfig)(
+                        Sub(f)
+                            f.chkTransmitLoAlarm.Checked = True
+                            f.chkTransmitHiAlarm.Checked = False
+                            f.txtAlarmLo.Text = "20"
+                            ' a refused deadband (over 2.5%FS) first, then mended and checked with Validate
+                            f.txtDeadbandLo.Text = "6"
+                            f.cmdSave.PerformClick()
+                            f.txtDeadbandLo.Text = "1"
+                            Ui.ClickLink(f.lnkCheckEntries)
+                            f.cmdSave.PerformClick()
+                        End Sub)
+                    main.myctlChannelsAPM(1).cmdChannel.PerformClick()
+                    ' the unit holds the low deadband, 1 on this channel's scale, as its hysteresis
+                    Assert.Equal("2.000", Ui.UnitHolds(main, "cc 2").Split(" "c)(4))
+                End Sub)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub J21_InterrupterVerifyThenSettingsApplyAndRefuseBadTimes()
         Using unit As New SimulatedUnit(3, "RM4010 V4.26")
             Ui.Run(
