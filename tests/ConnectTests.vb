@@ -90,8 +90,8 @@ Public Class ConnectTests
                     Dim main = Ui.StartOnSavedPort(3)
                     ' the unit's clock, power and GPS change; the poll picks them up
                     Ui.UnitHolds(main, "st 01 02 03")
-                    Ui.UnitHolds(main, "MV 11.10 12.20 13.30")
-                    Ui.UnitHolds(main, "GS GPS fix 3D ant 1 sats 3 pos el/lon/lat 100.0 -70.5000 41.2500")
+                    unit.Measures("MV 11.10 12.20 13.30")
+                    unit.Measures("GS GPS fix 3D ant 1 sats 3 pos el/lon/lat 100.0 -70.5000 41.2500")
                     main.tmrMain.Interval = 200
                     Dim gps = main.tblLayoutRight.Controls("ctlGPS").Controls("grpGPS")
                     Ui.WaitUntil(Function() gps.Controls("lblSatellites").Text.EndsWith(": 3"))

@@ -22,7 +22,7 @@ Public Class RadioAndFilesTests
                     Dim main = StartOnSavedPort(3)
                     Assert.Equal(System.Drawing.Color.Lime, main.myctlRSSIpanel.barRSSI.BackColor)
                     main.NoSatelliteSignalMessage = False
-                    Ui.UnitHolds(main, "gr 5")
+                    unit.Measures("gr 5")
                     main.myctlRSSIpanel.tmrAutoUpdate.Interval = 100
                     Ui.WaitUntil(Function() System.Windows.Forms.Application.OpenForms.OfType(Of frm3011SatSignal).Any(), 90)
                     Assert.Equal(System.Drawing.Color.Red, main.myctlRSSIpanel.barRSSI.BackColor)
@@ -132,9 +132,12 @@ Public Class RadioAndFilesTests
                     Ui.WhenFindDevicesListsPick("COM4")
                     main.mnuSerialPort.PerformClick()
                     Assert.Equal("06:00:00 1440", Ui.UnitHolds(main, "rt"))
+                    Dim reading = Ui.UnitHolds(main, "gi 1")
                     Ui.WhenShown(Of Form)(Sub(dialog) Ui.Press(dialog, "Open"), Function(f) f.Text = "Open Template")
                     main.mnuLoadTemplate.PerformClick()
                     Assert.Equal("05 15 00 720", Ui.UnitHolds(main, "rt"))
+                    ' what the unit measures is not set by the template's copy of the first unit's readings
+                    Assert.Equal(reading, Ui.UnitHolds(main, "gi 1"))
 
                     ' loading the template built new panels; those are the ones the next switch leaves
                     panels.Add(main.myctlRSSIpanel)

@@ -211,7 +211,7 @@ Public Class SettingsTests
                 Sub()
                     Dim main = Ui.StartOnSavedPort(3)
                     Assert.Equal("HI", main.myctlChannelsAPM(4).lblInput.Text)
-                    Ui.UnitHolds(main, "gi 5 LOW LO")
+                    unit.Measures("gi 5 LOW LO")
                     main.myctlChannelInformationAPM.btnReadNow.PerformClick()
                     Assert.Equal("LO", main.myctlChannelsAPM(4).lblInput.Text)
                 End Sub)

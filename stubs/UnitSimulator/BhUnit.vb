@@ -22,6 +22,9 @@ Public Class BhUnit
     Private Shared ReadOnly channelEchoed As String() = {"cc", "gi", "ss", "ms", "ac", "sa"}
     ' Commands that only act: they answer OK and hold nothing to read back.
     Private Shared ReadOnly actions As String() = {"vm", "pr", "sc", "tp", "GP", "ts"}
+    ' Readings the unit measures itself (inputs, meter count, signal, test points, GPS, volts):
+    ' a line that tries to set one is refused, as the unit refuses what it does not take.
+    Private Shared ReadOnly measured As String() = {"gi", "ga", "gr", "tp", "GS", "MV"}
 
     Public Sub New(gvName As String)
         Dim parts = gvName.Split(New Char() {" "c}, 2)
@@ -141,8 +144,11 @@ Public Class BhUnit
         End Select
     End Sub
 
-    ''' <summary>The reply to one command line, without its closing CR.</summary>
-    Public Function Answer(line As String) As String
+    ''' <summary>
+    ''' The reply to one command line, without its closing CR. Measuring, the line is what the unit
+    ''' now measures, given as the write of that reading ("gi 5 LOW LO", "MV 11.10 12.20 13.30").
+    ''' </summary>
+    Public Function Answer(line As String, Optional measuring As Boolean = False) As String
         Dim command = String.Join(" ", line.Split(New Char() {" "c}, StringSplitOptions.RemoveEmptyEntries))
         If command = "--" Then Return "CONFIG" & vbCr & "OK"
         If command = "gv" Then Return HardwareName & " " & Version
@@ -163,14 +169,15 @@ Public Class BhUnit
         If settings.ContainsKey(command) Then Return settings(command)
         For take = tokens.Length - 1 To 1 Step -1
             Dim key = String.Join(" ", tokens.Take(take))
-            If settings.ContainsKey(key) Then Return Write(key, String.Join(" ", tokens.Skip(take)))
+            If settings.ContainsKey(key) Then Return Write(key, String.Join(" ", tokens.Skip(take)), measuring)
         Next
         Return If(actions.Contains(tokens(0)), "OK", "ERR")
     End Function
 
-    Private Function Write(key As String, value As String) As String
+    Private Function Write(key As String, value As String, measuring As Boolean) As String
         Dim keyTokens = key.Split(" "c)
         Dim base = keyTokens(0)
+        If measured.Contains(base) AndAlso Not measuring Then Return "ERR"
         Select Case base
             Case "cc"
                 Dim ch = keyTokens(1)

@@ -1,5 +1,6 @@
 ' Stand-in for a field unit (a device: not rebuilt) on the far end of the program's serial line.
 ' Usage: mono UnitSimulator.exe COMn "<gv name>"   e.g. COM3 "RM4010 V4.26", or COM3 "ICP+" (ORB protocol)
+' A BH unit takes what it measures from its input, one reading a line ("MV 11.10 12.20 13.30").
 ' It links ./COMn in the working folder to a pty and answers every command the program sends.
 Imports System.Text
 
@@ -23,11 +24,26 @@ Module Program
         End If
         Dim unit As New BhUnit(args(1))
         Console.WriteLine("{0}: {1} {2} ({3} {4})", args(0), unit.HardwareName, unit.Version, If(unit.Family = "", "unknown", unit.Family), unit.Radio)
+        ' each line on the input is a new reading the unit measures, acknowledged on the output
+        Dim readings As New Threading.Thread(
+            Sub()
+                Dim line = Console.ReadLine()
+                While line IsNot Nothing
+                    SyncLock unit
+                        Console.WriteLine("= {0}: {1}", line, unit.Answer(line, True))
+                    End SyncLock
+                    line = Console.ReadLine()
+                End While
+            End Sub) With {.IsBackground = True}
+        readings.Start()
         Dim pending As New StringBuilder
         Do
             For Each b As Byte In link.Receive()
                 If b = 13 Then
-                    Dim reply = unit.Answer(pending.ToString())
+                    Dim reply As String
+                    SyncLock unit
+                        reply = unit.Answer(pending.ToString())
+                    End SyncLock
                     Console.WriteLine("> {0}" & vbLf & "< {1}", pending, reply.Replace(vbCr, " | "))
                     pending.Clear()
                     link.Send(Encoding.ASCII.GetBytes(reply & vbCr))
