@@ -43,7 +43,7 @@ Partial Class ctlCommsGSMSettings
         Me.TableLayoutPanel1.Controls.Add(Me.lblReportOriginDesc, 0, 3)
         Me.TableLayoutPanel1.Controls.Add(Me.lblReportOrigin, 1, 3)
         Me.TableLayoutPanel1.Controls.Add(Me.picGSM, 0, 0)
-        Me.TableLayoutPanel1.Controls.Add(Me.lnkSim, 1, 0)
+        Me.TableLayoutPanel1.Controls.Add(Me.lnkSim, 2, 0)
         Me.TableLayoutPanel1.Location = New System.Drawing.Point(3, 3)
         Me.TableLayoutPanel1.Name = "TableLayoutPanel1"
         Me.TableLayoutPanel1.RowCount = 5

@@ -92,7 +92,18 @@ Public Class RadioAndFilesTests
                             chosen = f.cboSims.Text
                             f.btnSaveSim.PerformClick()
                         End Sub)
-                    Ui.ClickLink(main.myctlRSSIpanel.pnlCommsSettings.Controls.OfType(Of ctlCommsGSMSettings).Single().lnkSim)
+                    ' the link is drawn where the user can click it: no part of it is cut off by the
+                    ' table, panel or window it lies in
+                    Dim link = main.myctlRSSIpanel.pnlCommsSettings.Controls.OfType(Of ctlCommsGSMSettings).Single().lnkSim
+                    Dim whole = link.RectangleToScreen(link.ClientRectangle), shown = whole
+                    Dim container = link.Parent
+                    While container IsNot Nothing
+                        shown.Intersect(container.RectangleToScreen(container.ClientRectangle))
+                        container = container.Parent
+                    End While
+                    Assert.True(link.Visible)
+                    Assert.Equal(whole, shown)
+                    Ui.ClickLink(link)
                     Assert.NotEqual("41080115", Ui.UnitHolds(main, "rd"))
                     Assert.Equal(Ui.UnitHolds(main, "rd"), globals.device.radio.gsmReportDestination)
                 End Sub)
