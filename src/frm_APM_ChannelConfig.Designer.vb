@@ -1081,7 +1081,7 @@ Partial Class frm_APM_ChannelConfig
         'lnkCheckEntries
         '
         Me.lnkCheckEntries.AutoSize = True
-        Me.lnkCheckEntries.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.lnkCheckEntries.Anchor = System.Windows.Forms.AnchorStyles.None
         Me.lnkCheckEntries.Location = New System.Drawing.Point(3, 741)
         Me.lnkCheckEntries.Name = "lnkCheckEntries"
         Me.lnkCheckEntries.Size = New System.Drawing.Size(540, 23)

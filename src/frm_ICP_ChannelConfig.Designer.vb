@@ -1089,7 +1089,7 @@ Partial Class frm_ICP_ChannelConfig
         'lnkCounter1
         '
         Me.lnkCounter1.AutoSize = True
-        Me.lnkCounter1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.lnkCounter1.Anchor = System.Windows.Forms.AnchorStyles.None
         Me.lnkCounter1.Location = New System.Drawing.Point(78, 91)
         Me.lnkCounter1.Name = "lnkCounter1"
         Me.lnkCounter1.Size = New System.Drawing.Size(53, 20)
@@ -1101,7 +1101,7 @@ Partial Class frm_ICP_ChannelConfig
         'lnkCounter2
         '
         Me.lnkCounter2.AutoSize = True
-        Me.lnkCounter2.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.lnkCounter2.Anchor = System.Windows.Forms.AnchorStyles.None
         Me.lnkCounter2.Location = New System.Drawing.Point(137, 91)
         Me.lnkCounter2.Name = "lnkCounter2"
         Me.lnkCounter2.Size = New System.Drawing.Size(53, 20)
@@ -1113,7 +1113,7 @@ Partial Class frm_ICP_ChannelConfig
         'lnkCounter3
         '
         Me.lnkCounter3.AutoSize = True
-        Me.lnkCounter3.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.lnkCounter3.Anchor = System.Windows.Forms.AnchorStyles.None
         Me.lnkCounter3.Location = New System.Drawing.Point(196, 91)
         Me.lnkCounter3.Name = "lnkCounter3"
         Me.lnkCounter3.Size = New System.Drawing.Size(53, 20)

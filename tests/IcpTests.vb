@@ -198,6 +198,29 @@ Public Class IcpTests
     End Sub
 
     <Fact>
+    Public Sub J29_CounterLinksShowTheCountersAndAClickedOneWritesTheValueGiven()
+        Ui.Run(
+            Sub()
+                Dim main = icp.Program()
+                Dim shown As Boolean() = Nothing
+                Ui.WhenShown(Of frm_ICP_ChannelConfig)(
+                    Sub(dialog)
+                        shown = {dialog.lnkCounter1, dialog.lnkCounter2, dialog.lnkCounter3}.Select(Function(link) Ui.LinkTextShown(link)).ToArray()
+                        Ui.WhenShown(Of Form)(
+                            Sub(box)
+                                box.Controls.OfType(Of TextBox)().Single().Text = "25"
+                                Ui.Press(box, "OK")
+                            End Sub, Function(box) box.Text = "Counter")
+                        Ui.ClickLink(dialog.lnkCounter1)
+                        dialog.Close()
+                    End Sub)
+                Ui.ClickLink(main.myctlChannelInformationICP.lnkChangeSettings)
+                Assert.Equal({True, True, True}, shown)
+                Assert.Equal(25, CInt(IcpHolds(200, 92)))
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub J32_InterruptionStartsAndStops_AndTheResumeHourIsApplied()
         Ui.Run(
             Sub()

@@ -330,6 +330,7 @@ Public Class SettingsTests
                             f.txtDeadbandLo.Text = "6"
                             f.cmdSave.PerformClick()
                             f.txtDeadbandLo.Text = "1"
+                            Assert.True(Ui.LinkTextShown(f.lnkCheckEntries))
                             Ui.ClickLink(f.lnkCheckEntries)
                             f.cmdSave.PerformClick()
                         End Sub)

@@ -188,6 +188,19 @@ Public NotInheritable Class Ui
         onLinkClicked.Invoke(link, {New LinkLabelLinkClickedEventArgs(link.Links(0))})
     End Sub
 
+    ''' <summary>Whether the link's text is drawn where it lies: its link colour shows within its bounds.</summary>
+    Public Shared Function LinkTextShown(link As LinkLabel) As Boolean
+        Using picture As New System.Drawing.Bitmap(link.Width, link.Height)
+            link.DrawToBitmap(picture, New System.Drawing.Rectangle(System.Drawing.Point.Empty, link.Size))
+            For x = 0 To picture.Width - 1
+                For y = 0 To picture.Height - 1
+                    If picture.GetPixel(x, y).ToArgb() = link.LinkColor.ToArgb() Then Return True
+                Next
+            Next
+        End Using
+        Return False
+    End Function
+
     ''' <summary>Presses a message box's button by its text (Yes, No, OK ...).</summary>
     Public Shared Sub Press(box As Form, text As String)
         box.Controls.OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = text).PerformClick()
