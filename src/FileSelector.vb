@@ -26,9 +26,12 @@ Public Class FileSelector
         SelectedFiles.Clear()
         For Each lbItemName In listSelected.Items
             For Each sourceFile As String In SourceFiles
-                ' Matching is by substring, so one listed name can add several full paths. For
-                ' example "a.log" also matches "dir\ba.log".
-                If (sourceFile.Contains(lbItemName)) Then SelectedFiles.Add(sourceFile)
+                ' Matching is by the whole file name, and each listed name adds one full path not
+                ' already added. For example "a.log" does not match "dir\ba.log".
+                If sourceFile.Substring(sourceFile.LastIndexOf("\") + 1) = lbItemName AndAlso Not SelectedFiles.Contains(sourceFile) Then
+                    SelectedFiles.Add(sourceFile)
+                    Exit For
+                End If
             Next
         Next
         Me.DialogResult = DialogResult.OK
