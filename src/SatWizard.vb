@@ -98,7 +98,7 @@ Public Class SatWizard
             signalTimer.Stop()
             signalTimer.Enabled = False
             signalTimer.Dispose()
-            Me.Dispose()
+            Me.Close()
         ElseIf activePanel.Name = "page1" Then
             If myWizard1.ValidateLatitude() And myWizard1.ValidateLongitude Then
                 Me.Controls("page1").Dispose()
@@ -107,7 +107,7 @@ Public Class SatWizard
                 signalTimer.Stop()
                 signalTimer.Enabled = False
                 signalTimer.Dispose()
-                Me.Dispose()
+                Me.Close()
             End If
         Else
             Me.Controls("page1").Dispose()
@@ -116,7 +116,7 @@ Public Class SatWizard
             signalTimer.Stop()
             signalTimer.Enabled = False
             signalTimer.Dispose()
-            Me.Dispose()
+            Me.Close()
         End If
     End Sub
 
@@ -227,7 +227,7 @@ Public Class SatWizard
             signalTimer.Stop()
             signalTimer.Enabled = False
             signalTimer.Dispose()
-            Me.Dispose()
+            Me.Close()
         Else
             MessageBox.Show("Could not save satellite selection.", "Could not save satellite", _
                 MessageBoxButtons.OK)
@@ -327,6 +327,9 @@ Public Class SatWizard
     End Sub
 
     Private Sub OnTimedEvent(ByVal source As Object, ByVal e As System.Timers.ElapsedEventArgs)
+        If signalTimer Is Nothing OrElse Me.IsDisposed OrElse Not Me.IsHandleCreated Then
+            Return
+        End If
         SetSignalStrengthProp()
 
     End Sub
@@ -353,6 +356,7 @@ Public Class SatWizard
         DisableSound()
         If signalTimer IsNot Nothing Then
             signalTimer.Stop()
+            signalTimer.Dispose()
         End If
         signalTimer = Nothing
     End Sub
