@@ -27,14 +27,16 @@ Public Class Wizard1
             err = 0
             found = 0
             formatError = False
-            ' Only a FormatException from the two status reads is caught here. It turns both boxes
-            ' red, and lat and lon stay 0.
+            ' Only a FormatException or ArgumentOutOfRangeException from the two status reads is
+            ' caught here. It turns both boxes red, and lat and lon stay 0.
             Try
                 temp = device.doTxRx(configTool.bhPort, "tp 5 4 8")
                 err = Integer.Parse(temp.Substring(2), NumberStyles.HexNumber)
                 temp = device.doTxRx(configTool.bhPort, "tp 5 5 8")
                 found = Integer.Parse(temp.Substring(2), NumberStyles.HexNumber)
             Catch ex As FormatException
+                formatError = True
+            Catch ex As ArgumentOutOfRangeException
                 formatError = True
             End Try
             ' The position is read only when err is 1 and found is above 0. Otherwise lat and lon
@@ -43,21 +45,27 @@ Public Class Wizard1
                 Dim temp2 As String
                 Dim latitude As String
                 Dim longitude As String
-                temp = device.doTxRx(configTool.bhPort, "tp 5 2 8")
-                status = Integer.Parse(temp.Substring(2), NumberStyles.HexNumber)
-                temp = device.doTxRx(configTool.bhPort, "tp 5 16 24")
-                If Not String.IsNullOrEmpty(temp) Then
-                    temp2 = CheckForNegative(temp.Substring(2))
-                    ' The raw value is divided by 3600 and Convert.ToInt32 rounds to the nearest
-                    ' integer, with ties going to even. For example, 1FA40 hex = 129600, which
-                    ' gives 36.
-                    lat = Convert.ToInt32(Integer.Parse(temp2, NumberStyles.HexNumber) / 3600)
-                End If
-                temp = device.doTxRx(configTool.bhPort, "tp 5 17 24")
-                If Not String.IsNullOrEmpty(temp) Then
-                    temp2 = CheckForNegative(temp.Substring(2))
-                    lon = Convert.ToInt32(Integer.Parse(temp2, NumberStyles.HexNumber) / 3600)
-                End If
+                Try
+                    temp = device.doTxRx(configTool.bhPort, "tp 5 2 8")
+                    status = Integer.Parse(temp.Substring(2), NumberStyles.HexNumber)
+                    temp = device.doTxRx(configTool.bhPort, "tp 5 16 24")
+                    If Not String.IsNullOrEmpty(temp) Then
+                        temp2 = CheckForNegative(temp.Substring(2))
+                        ' The raw value is divided by 3600 and Convert.ToInt32 rounds to the nearest
+                        ' integer, with ties going to even. For example, 1FA40 hex = 129600, which
+                        ' gives 36.
+                        lat = Convert.ToInt32(Integer.Parse(temp2, NumberStyles.HexNumber) / 3600)
+                    End If
+                    temp = device.doTxRx(configTool.bhPort, "tp 5 17 24")
+                    If Not String.IsNullOrEmpty(temp) Then
+                        temp2 = CheckForNegative(temp.Substring(2))
+                        lon = Convert.ToInt32(Integer.Parse(temp2, NumberStyles.HexNumber) / 3600)
+                    End If
+                Catch ex As FormatException
+                    formatError = True
+                Catch ex As ArgumentOutOfRangeException
+                    formatError = True
+                End Try
 
             End If
             If formatError Then
