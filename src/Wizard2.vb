@@ -101,7 +101,7 @@ Public Class Wizard2
                 _satLong = 296
             Case 1
                 _sat = 3
-                _satLong = 182
+                _satLong = 178
             Case 0
                 _sat = 4
                 _satLong = 142
