@@ -107,24 +107,28 @@ Public Class Wizard3
         lblN.Size = New Size(10, 10)
         lblN.Font = New Font(System.Drawing.FontFamily.GenericSansSerif, 6)
         lblN.Text = "N"
+        lblN.Name = "lblN"
 
         Dim lblE As New Label
         lblE.Location = New Point(362, 97)
         lblE.Size = New Size(10, 10)
         lblE.Font = New Font(System.Drawing.FontFamily.GenericSansSerif, 6)
         lblE.Text = "E"
+        lblE.Name = "lblE"
 
         Dim lblS As New Label
         lblS.Location = New Point(316, 143)
         lblS.Size = New Size(10, 10)
         lblS.Font = New Font(System.Drawing.FontFamily.GenericSansSerif, 6)
         lblS.Text = "S"
+        lblS.Name = "lblS"
 
         Dim lblW As New Label
         lblW.Location = New Point(264, 97)
         lblW.Size = New Size(10, 10)
         lblW.Font = New Font(System.Drawing.FontFamily.GenericSansSerif, 6)
         lblW.Text = "W"
+        lblW.Name = "lblW"
 
         Me.Controls.Add(aBearing)
         Me.Controls.Add(lblN)
@@ -161,6 +165,11 @@ Public Class Wizard3
             ' previous ones are disposed before it runs again.
             Me.Controls("myAngle").Dispose()
             Me.Controls("myBearing").Dispose()
+            For Each n As String In New String() {"lblN", "lblE", "lblS", "lblW"}
+                Dim f As Font = Me.Controls(n).Font
+                Me.Controls(n).Dispose()
+                f.Dispose()
+            Next
             _siteLong = SatWizard.SiteLong
             _satLong = SatWizard.SatLong
             _lat = SatWizard._latitude
@@ -188,7 +197,7 @@ Public Class myUserBearing
         Dim R As Double = Math.Abs(_bearing + 270) / 180 * 3.14159625
         Dim x As Integer = CInt(40 + (Math.Cos(R) * 40))
         Dim y As Integer = CInt(40 + (Math.Sin(R) * 40))
-        Dim g As Graphics = Me.CreateGraphics()
+        Dim g As Graphics = e.Graphics
         Dim blkPen As New Pen(Color.Black, 3)
         Dim blkPen2 As New Pen(Color.Black, 3)
         Dim redPen As New Pen(Color.Red, 3)
@@ -196,6 +205,9 @@ Public Class myUserBearing
         g.DrawLine(blkPen, 40, 80, 40, 0)
         g.DrawLine(blkPen2, 0, 40, 80, 40)
         g.DrawLine(redPen, 40, 40, x, y)
+        blkPen.Dispose()
+        blkPen2.Dispose()
+        redPen.Dispose()
     End Sub
 End Class
 Public Class myUserAngle
@@ -217,13 +229,15 @@ Public Class myUserAngle
         Dim R As Double = Math.Abs(_angle + 270) / 180 * 3.14159625
         Dim x As Integer = CInt(5 + (Math.Cos(R) * 80))
         Dim y As Integer = CInt(80 + (Math.Sin(R) * 80))
-        Dim g As Graphics = Me.CreateGraphics()
+        Dim g As Graphics = e.Graphics
         Dim blkPen As New Pen(Color.Black, 3)
         blkPen.EndCap = LineCap.ArrowAnchor
         Dim redPen As New Pen(Color.Red, 3)
         redPen.EndCap = LineCap.ArrowAnchor
         g.DrawLine(blkPen, 5, 80, 5, 0)
         g.DrawLine(redPen, 5, 70, x, y)
+        blkPen.Dispose()
+        redPen.Dispose()
 
     End Sub
 End Class
