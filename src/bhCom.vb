@@ -63,6 +63,7 @@ Public Class bhCom
     Private vSending As Boolean
     Private rxCursor As Integer = 0
     Private pxCursor As Integer = 0
+    Private ReadOnly queueLock As New Object
 
     Private serialTypes() = New Object() {"orbserial", "usb", "serial"}
     Private bIsSerial As Boolean
@@ -212,8 +213,8 @@ Public Class bhCom
 
         outstr = ""
         i = 0
-        Do While i < SI_MAX_DEVICE_STRLEN And Not (Val(Str.Chars(i)) = 0)
-            outstr = outstr + Chr(Val(Str.Chars(i)))
+        Do While i < SI_MAX_DEVICE_STRLEN AndAlso i < Str.Length AndAlso Str.Chars(i) <> Chr(0)
+            outstr = outstr + Str.Chars(i)
             i = i + 1
         Loop
         ConvertToVBString = outstr
@@ -301,13 +302,15 @@ Public Class bhCom
 
             ' Each read of Response removes one line from the queue. "" means empty, and it can't
             ' be told apart from an empty response line.
-            If Tail <> Head Then
-                S = vResponses(Tail)
-                Tail = (Tail + 1) Mod 100
-                vNumResponses = vNumResponses - 1
-            Else
-                S = ""
-            End If
+            SyncLock queueLock
+                If Tail <> Head Then
+                    S = vResponses(Tail)
+                    Tail = (Tail + 1) Mod 100
+                    vNumResponses = vNumResponses - 1
+                Else
+                    S = ""
+                End If
+            End SyncLock
 
             Response = S
         End Get
@@ -328,9 +331,6 @@ Public Class bhCom
     Public WriteOnly Property Output() As String
         Set(ByVal outstr As String)
             Dim cmdDelay As Single
-            Dim StartTime As Date
-            Dim TimeNow As TimeSpan
-            Dim StopTime As Double
             Dim j As Long
 
             ' In VB, a String compared to Nothing is also equal to "", so an empty command sends
@@ -353,12 +353,8 @@ Public Class bhCom
                 'bring device out of config mode
                 serPort.BreakState = True
                 'dont muck about here.
-                StartTime = Now
-                TimeNow = StartTime.TimeOfDay()
-                StopTime = TimeNow.TotalMilliseconds() + 500
-                While TimeNow.TotalMilliseconds() < StopTime
-                    StartTime = Now
-                    TimeNow = StartTime.TimeOfDay()
+                Dim breakTimer As Diagnostics.Stopwatch = Diagnostics.Stopwatch.StartNew()
+                While breakTimer.ElapsedMilliseconds < 500
                 End While
                 serPort.BreakState = False
 
@@ -378,44 +374,39 @@ Public Class bhCom
             ' ends the loop early.
             While (vGotResponse = False) And (count > 0)
                 For j = 1 To Len(outstr)
-                    ' A failed write returns at once, so neither timeOut nor the closing
-                    ' dataSending(False, "") is raised for this send.
+                    ' A failed write returns at once, after flagging a timeout and raising timeOut
+                    ' and the closing dataSending(False, "") for this send.
                     Try
                         ' Send the next character of the output string
                         serPort.Write(Mid(outstr, j, 1))
                     Catch ex As Exception
                         ' sometimes exceptions are raised when deleting(clear) the serial(USB-COM) between reconnects 
+                        vTimeOut = True
+                        RaiseEvent timeOut(outstr, outstr)
+                        RaiseEvent dataSending(False, "")
+                        vSending = False
                         Return
                     End Try
 
                     ' Delay for one characters worth of time at the current baud rate
-                    StartTime = Now
-                    TimeNow = StartTime.TimeOfDay()
+                    Dim charTimer As Diagnostics.Stopwatch = Diagnostics.Stopwatch.StartNew()
                     ' At 9600 baud this is 1000 / 9600 ≈ 0.104 ms after each character.
-                    StopTime = TimeNow.TotalMilliseconds() + 1000 / serPort.BaudRate
-
-                    While TimeNow.TotalMilliseconds() < StopTime
-                        StartTime = Now
-                        TimeNow = StartTime.TimeOfDay()
+                    While charTimer.Elapsed.TotalMilliseconds < 1000 / serPort.BaudRate
                     End While
 
                 Next
                 sCommand = outstr
 
-                StartTime = Now
-                TimeNow = StartTime.TimeOfDay()
+                Dim waitTimer As Diagnostics.Stopwatch = Diagnostics.Stopwatch.StartNew()
                 ' cmdDelay is in seconds, e.g. ModbusCmdDelay 10 gives 10000 ms per attempt.
-                StopTime = TimeNow.TotalMilliseconds() + cmdDelay * 1000
-                ' DoEvents keeps the UI running during the wait; globals.bAbort ends only this
-                ' wait, not the resend loop.
-                While (TimeNow.TotalMilliseconds() < StopTime) And (vGotResponse = False) And (globals.bAbort = False)
+                ' DoEvents keeps the UI running during the wait; globals.bAbort ends this
+                ' wait and the resend loop.
+                While (waitTimer.ElapsedMilliseconds < cmdDelay * 1000) And (vGotResponse = False) And (globals.bAbort = False)
                     System.Windows.Forms.Application.DoEvents()
-
-                    StartTime = Now
-                    TimeNow = StartTime.TimeOfDay()
                 End While
 
                 count = count - 1
+                If globals.bAbort Then Exit While
 
             End While
 
@@ -497,10 +488,12 @@ Public Class bhCom
     End Property
 
     Public Sub flushQueue()
-        vNumResponses = 0
-        Head = 0
-        Tail = 0
-        TheInputBuffer = ""
+        SyncLock queueLock
+            vNumResponses = 0
+            Head = 0
+            Tail = 0
+            TheInputBuffer = ""
+        End SyncLock
     End Sub
 
     Private Function getCmdDelay(ByRef cmd As String) As Single
@@ -623,11 +616,13 @@ Public Class bhCom
                     RaiseEvent stateChanged(vAwake)
                 Else
                     ' Both rings hold 100 entries and wrap modulo 100 (99 + 1 -> 0).
-                    strResponseQueue(rxCursor) = newresp
-                    vNumResponses = vNumResponses + 1
-                    vResponses(Head) = newresp
-                    rxCursor = ((rxCursor + 1) Mod 100)
-                    Head = (Head + 1) Mod 100
+                    SyncLock queueLock
+                        strResponseQueue(rxCursor) = newresp
+                        vNumResponses = vNumResponses + 1
+                        vResponses(Head) = newresp
+                        rxCursor = ((rxCursor + 1) Mod 100)
+                        Head = (Head + 1) Mod 100
+                    End SyncLock
                     RaiseEvent ResponseReceived(vNumResponses)
                     vGotResponse = True
                     vTimeOut = False
