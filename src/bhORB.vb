@@ -181,6 +181,7 @@ Public Class bhOrb
     Dim txQueue As List(Of Byte())
     Dim SendQueue As List(Of Byte)
     Dim vNumResponses As Integer = 0
+    Private ReadOnly queueLock As New Object
     Dim vGotResponse As Boolean
     Dim vAwake As Boolean = False
     Dim vTimeOut As Boolean
@@ -243,13 +244,15 @@ Public Class bhOrb
     ReadOnly Property Response() As String
         Get
             Response = ""
-            If pxCursor <> rxCursor Then
-                Response = globals.strResponseQueue(pxCursor)
-                pxCursor = (pxCursor + 1) Mod 100
-                vNumResponses -= 1
-            Else
-                Response = "NOTHING"
-            End If
+            SyncLock queueLock
+                If pxCursor <> rxCursor Then
+                    Response = globals.strResponseQueue(pxCursor)
+                    pxCursor = (pxCursor + 1) Mod 100
+                    vNumResponses -= 1
+                Else
+                    Response = "NOTHING"
+                End If
+            End SyncLock
         End Get
     End Property
 
@@ -300,11 +303,11 @@ Public Class bhOrb
                 If Not bWaitForResponse Then
                     Exit Do
                 End If
-                time = Now.TimeOfDay.TotalMilliseconds
+                time = Now.Ticks / TimeSpan.TicksPerMillisecond
 
                 timeoutAt = time + (delay * 1000)
 
-                While (Now.TimeOfDay.TotalMilliseconds < timeoutAt) And (Not vGotResponse)
+                While (Now.Ticks / TimeSpan.TicksPerMillisecond < timeoutAt) And (Not vGotResponse)
                     ' DoEvents keeps the UI responsive while DataReceived, on the port's worker
                     ' thread, sets vGotResponse to end the wait. Other UI handlers can run here,
                     ' including ones that send.
@@ -476,6 +479,9 @@ Public Class bhOrb
             Dim i As Integer = Asc(TheOrbInputBuffer.Chars(2)) + (Asc(TheOrbInputBuffer.Chars(3)) << 8)
 
             While (TheOrbInputBuffer.Length > 0)
+                If TheOrbInputBuffer.Length > 3 Then
+                    i = Asc(TheOrbInputBuffer.Chars(2)) + (Asc(TheOrbInputBuffer.Chars(3)) << 8)
+                End If
 
 
                 'before we start, assume the length is correct and see if the first every found packet type header in the input buffer....
@@ -494,8 +500,8 @@ Public Class bhOrb
                         i = TheOrbInputBuffer.Length
                     End If
                 ElseIf i = 0 Then
-                    ' A length of zero stops parsing and keeps the bytes buffered.
-                    Exit While
+                    ' A length of zero is bogus, so the whole buffer is taken as one frame.
+                    i = TheOrbInputBuffer.Length
                 End If
                 mystr = TheOrbInputBuffer.Substring(0, i)
 
@@ -514,9 +520,11 @@ Public Class bhOrb
                 'remove the whole contents of the frame from the buffer...
                 TheOrbInputBuffer = TheOrbInputBuffer.Remove(0, i)
 
-                globals.strResponseQueue(rxCursor) = mystr
-                rxCursor = (rxCursor + 1) Mod 100
-                vNumResponses += 1
+                SyncLock queueLock
+                    globals.strResponseQueue(rxCursor) = mystr
+                    rxCursor = (rxCursor + 1) Mod 100
+                    vNumResponses += 1
+                End SyncLock
                 ' This ends the wait loop in output.
                 vGotResponse = True
                 vTimeOut = False

@@ -285,6 +285,27 @@ Public Class IcpTests
     End Sub
 
     <Fact>
+    Public Sub TwoRepliesOfDifferentLengthsReadTogetherAreBothTaken()
+        Ui.Run(
+            Sub()
+                Dim main = icp.Program()
+                Dim held = globals.device.icp.icpCommands.bhOrbCommands.Where(Function(c) c.opcode = 200 AndAlso (c.offset = 44 OrElse c.offset = 0)).ToList()
+                held.ForEach(Sub(c) c.response = Nothing)
+                ' gets of 200/44 (an int16 reply, 13 bytes) and 200/0 (a string, 15 bytes), sent
+                ' together: both replies wait for the next read of the port
+                For Each offset As Byte In {44, 0}
+                    Dim getFrame As Byte() = {&H86, &H41, 9, 0, &H11, &HC8, offset, 0, 0}
+                    globals.device.icp.fletcherEncodeByteArray(getFrame)
+                    main.sendToOrbPort(AsReceived(getFrame), 1, 1.0F, False)
+                Next
+                Threading.Thread.Sleep(1000)
+                Ui.WaitUntil(Function() held.All(Function(c) c.response IsNot Nothing), 5)
+                Assert.Equal("3.40", globals.device.icp.icpCommands.returnParmeterValueByOpcodeoffset(200, 0))
+                Assert.Equal(CUShort(512), globals.device.icp.icpCommands.returnParmeterValueByOpcodeoffset(200, 44))
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub ConfigResponsesAreKeptInTheirDataType_AFrameOfTheWrongLengthIsRefused_AndAWriteTakesTheTypeRead()
         Ui.Run(
             Sub()
