@@ -267,7 +267,7 @@ Public Class bhRadio
         Dim ret As String = globals.device.doTxRx(unitPort, str)
         ' IndexOf is case-sensitive, so OK must appear in upper case, while ERR is matched in any
         ' case. A reply without OK or with ERR returns False.
-        If ret Is Nothing OrElse ret = "" Or ret.IndexOf("OK") < 0 Or ret.ToUpper.IndexOf("ERR") >= 0 Then
+        If ret Is Nothing OrElse ret = "" OrElse ret.IndexOf("OK") < 0 OrElse ret.ToUpper.IndexOf("ERR") >= 0 Then
             Return False
         End If
         Return True
@@ -278,7 +278,7 @@ Public Class bhRadio
     Public Function saveGateway(ByRef unitPort As bhCom, ByVal gateway As Integer) As Boolean
         Dim str As String = "gw " & gateway.ToString
         Dim ret As String = globals.device.doTxRx(unitPort, str)
-        If ret Is Nothing OrElse ret = "" Or ret.IndexOf("OK") < 0 Or ret.ToUpper.IndexOf("ERR") >= 0 Then
+        If ret Is Nothing OrElse ret = "" OrElse ret.IndexOf("OK") < 0 OrElse ret.ToUpper.IndexOf("ERR") >= 0 Then
             Return False
         End If
         ' The gateway is re-read only through a gw entry in RadioCommandList. For GSM and AER the
@@ -299,7 +299,7 @@ Public Class bhRadio
             str = "rp 1"
         End If
         Dim ret As String = globals.device.doTxRx(unitPort, str)
-        If ret Is Nothing OrElse ret = "" Or ret.IndexOf("OK") < 0 Or ret.ToUpper.IndexOf("ERR") >= 0 Then
+        If ret Is Nothing OrElse ret = "" OrElse ret.IndexOf("OK") < 0 OrElse ret.ToUpper.IndexOf("ERR") >= 0 Then
             Return False
         End If
         ' Only SAT's list holds rp, so RadioPower is refreshed after a power change only for SAT.
@@ -392,7 +392,7 @@ Public Class bhRadio
                             ' acknowledgement rather than data and counts as a failed attempt.
                             ' After four failures the fields keep their previous values, initially
                             ' "n/a".
-                            If response Is Nothing OrElse response.Length = 0 Or response = "" Or response.ToUpper.Contains("OK") Or response.ToUpper.Contains("ERR") Then
+                            If response Is Nothing OrElse response.Length = 0 OrElse response = "" OrElse response.ToUpper.Contains("OK") OrElse response.ToUpper.Contains("ERR") Then
                                 tries += 1
                                 Continue While
                             End If
@@ -432,7 +432,7 @@ Public Class bhRadio
                                         Continue While
                                     End If
                                 Case "AER"
-                                    If response.Trim Like "000-00000000" Then
+                                    If response.Trim Like "###-########" Then
                                         Me.radioESN = response
                                         Me.UnitISN = "n/a"
                                         Me.radioISN = "n/a"

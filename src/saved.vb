@@ -836,7 +836,7 @@ Module saved
                                     sRet = device.doTxRx(configTool.bhPort, line)
 
 
-                                    If sRet Is Nothing OrElse sRet.Length = 0 Or sRet = "" Or sRet.ToUpper.Contains("ERR") Then
+                                    If sRet Is Nothing OrElse sRet.Length = 0 OrElse sRet = "" OrElse sRet.ToUpper.Contains("ERR") Then
                                         i += 1
                                         ' Progress shows line.attempt, with lines counted from
                                         ' zero. "3.2" is the fourth template line after its second
