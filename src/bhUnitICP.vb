@@ -400,12 +400,13 @@ Public Class bhUnitICP
     ''' requests 200/0 and 200/44. The myParam results are always 0, because the Get only sends.
     ''' </summary>
     Public Sub identifyICPUnit()
+        bIsValidOrbResponse = False
         ConfigurationStellar(100, 200) = CByte(0)
         Dim myParam As Integer = ConfigurationStellar(200, 0)
 
         myParam = ConfigurationStellar(200, 44)
-        ' bIsValidOrbResponse is not cleared first. A true left by an earlier orbParse keeps gv as
-        ' "ICP/ICP+" even if this check fails.
+        ' bIsValidOrbResponse is cleared before the requests, so only a response to them or this
+        ' check sets gv to "ICP/ICP+".
         If configTool.bhOrbPort.bIsOrbTypeComms Then
             bIsValidOrbResponse = True
         End If
@@ -509,7 +510,7 @@ Public Class bhUnitICP
     End Function
     ''' <summary>
     ''' Returns 9 for a packet of 4 characters or fewer or an unknown type, 8 for an unknown header,
-    ''' and 10 for a length mismatch. Type 38 returns 38. Otherwise it returns the handler's result,
+    ''' and 10 for a length mismatch or a bad checksum. Type 38 returns 38. Otherwise it returns the handler's result,
     ''' and an unlisted type returns 0.
     ''' </summary>
     Public Function orbParse(ByVal parsePacket As String) As Integer
@@ -565,7 +566,7 @@ Public Class bhUnitICP
             Next
             Return 38
         End If
-        ' A checksum mismatch is only logged. Dispatch below still runs.
+        ' A checksum mismatch is logged and the packet is not dispatched.
         If fletcherDecode(parsePacket) <> 0 Then
             bValid = False
             Dim myStr0 As String
@@ -578,6 +579,7 @@ Public Class bhUnitICP
             If bDebugMode Then
                 Console.WriteLine(myStr0)
             End If
+            Return 10
         Else
             myStr = ""
             myStr = "Valid Fletcher ="
