@@ -204,7 +204,7 @@ Partial Class configTool
         '
         Me.mnuFile.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuViewEventLog, Me.mnuSaveEventlog, Me.ToolStripSeparator1, Me.mnuFileExit})
         Me.mnuFile.Name = "mnuFile"
-        Me.mnuFile.ShortcutKeys = System.Windows.Forms.Keys.F2
+        Me.mnuFile.ShortcutKeys = System.Windows.Forms.Keys.None
         Me.mnuFile.Size = New System.Drawing.Size(37, 20)
         Me.mnuFile.Text = "&File"
         '
