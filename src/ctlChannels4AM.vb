@@ -80,15 +80,18 @@ Public Class ctlChannels4AM
       If configTool.bIsBusy.Length <= 0 Then
         configTool.bIsBusy = "ctlChannels4AM::readNow"
 
-        .tmrMain.Enabled = False
+        Try
+          .tmrMain.Enabled = False
 
-        .Cursor = Cursors.WaitCursor
-        .showProgress(True, "", "")
-        device.readAPMChannels(.bhPort, configTool)
-        .showProgress(False, "", "")
-        .Cursor = Cursors.Default
-        .tmrMain.Enabled = True
-        configTool.bIsBusy = ""
+          .Cursor = Cursors.WaitCursor
+          .showProgress(True, "", "")
+          device.readAPMChannels(.bhPort, configTool)
+        Finally
+          .showProgress(False, "", "")
+          .Cursor = Cursors.Default
+          .tmrMain.Enabled = True
+          configTool.bIsBusy = ""
+        End Try
       End If
 
       .mnuReadUnitSettings.Enabled = True
