@@ -86,9 +86,9 @@ Public Class ctlChannelsICP
         ' While busy, the timer stays enabled, so the read is retried one interval later and the
         ' button keeps its waiting state.
         If configTool.bIsBusy.Length > 0 Then Exit Sub
-        ' Turning the timer off first makes each request a single delayed read, not a repeating
-        ' one.
-        tmrAutoUpdate.Enabled = False : readNow() : populate()
+        ' Turning the timer off first makes each request a single delayed read, unless auto
+        ' update is ticked, in which case it keeps repeating.
+        tmrAutoUpdate.Enabled = chkAutoUpdate.Checked : readNow() : populate()
         btnCheckInputs.Text = "Request new reads"
         btnCheckInputs.Enabled = True
 
