@@ -34,20 +34,27 @@ Public Class ctlRM4010Voltage
         ' if the RM-4010 does not have battery monitoring meters, hide
         ' the AC outage delays.
         If device.has_BatSolarDcv() = False Then
-            ' Nothing in populate makes this group visible again, so later refreshes keep it
-            ' hidden.
+            ' A later refresh shows this group again if the meters are present.
             grpACOutages.Visible = False
             grpACOutages.Enabled = False
+        Else
+            grpACOutages.Visible = True
+            grpACOutages.Enabled = True
         End If
 
         If device.does_Interruption() = False Then
-            ' Later refreshes never show these labels again once hidden.
+            ' A later refresh shows these labels again if interruption is supported.
             lblFailIntDesc.Visible = False
             lblRestoreIntDesc.Visible = False
             lblFailInt.Visible = False
             lblRestoreInt.Visible = False
             lblFailInt.Enabled = False
             lblRestoreInt.Enabled = False
+        Else
+            lblFailIntDesc.Visible = True
+            lblRestoreIntDesc.Visible = True
+            lblFailInt.Visible = True
+            lblRestoreInt.Visible = True
         End If
 
         ' restyle low DC voltage 
@@ -76,6 +83,7 @@ Public Class ctlRM4010Voltage
 
     Private Sub lnkRM4010Voltage_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkRM4010Voltage.LinkClicked
         ' pause the main timer if it is running
+        Dim timerWasRunning As Boolean = configTool.tmrMain.Enabled
         configTool.tmrMain.Enabled = False
 
         ' The modal call blocks until the dialog closes, so populate shows values as they stand
@@ -84,7 +92,7 @@ Public Class ctlRM4010Voltage
         populate()
 
         ' unpause
-        configTool.tmrMain.Enabled = True
+        configTool.tmrMain.Enabled = timerWasRunning
 
     End Sub
 
