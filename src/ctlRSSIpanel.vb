@@ -272,6 +272,7 @@ Public Class ctlRSSIpanel
             Return True
         Catch ex As FormatException
         Catch ex As ArgumentOutOfRangeException
+        Catch ex As System.Collections.Generic.KeyNotFoundException
         End Try
         Return False
     End Function
@@ -297,8 +298,9 @@ Public Class ctlRSSIpanel
 
     Private Sub tmrAutoUpdate_Tick(sender As Object, e As EventArgs) Handles tmrAutoUpdate.Tick
         ' The timer is off during the tick so a slow serial exchange cannot start another tick. It
-        ' is turned back on at the end.
+        ' is turned back on at the end, or when the weak signal popup closes if it was shown.
         tmrAutoUpdate.Enabled = False
+        Dim bPopupShown As Boolean = False
 
         ' bIsBusy is shared with other serial users. While it is set, this tick skips its work and
         ' waits for the next interval.
@@ -336,6 +338,8 @@ Public Class ctlRSSIpanel
                     ' Set popup location relative to configTool's screen location
                     Dim sig As frm3011SatSignal = New frm3011SatSignal(point.X + 150, configTool.Location.Y + 125)
                     tmrAutoUpdate.Stop()
+                    bPopupShown = True
+                    AddHandler sig.FormClosed, Sub(s, ev) tmrAutoUpdate.Enabled = chkAutoUpdate.Checked
                     sig.Show()
                 End If
             End If
@@ -350,7 +354,7 @@ Public Class ctlRSSIpanel
         End If
 
         configTool.bIsBusy = ""
-        tmrAutoUpdate.Enabled = True
+        If Not bPopupShown Then tmrAutoUpdate.Enabled = True
 
     End Sub
 
@@ -374,7 +378,6 @@ Public Class ctlRSSIpanel
         tmrTestPacket.Enabled = False
 
         If configTool.bIsBusy.Length > 0 Then
-            configTool.bIsBusy = ""
             tmrTestPacket.Enabled = True
             Exit Sub
         End If
