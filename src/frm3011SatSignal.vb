@@ -9,6 +9,10 @@ Public Class frm3011SatSignal
     Private Shared Function CreateRoundRectRgn(ByVal nLeftRect As Integer, ByVal nTopRect As Integer, ByVal nRightRect As Integer, ByVal nBottomRect As Integer, ByVal nWidthEllipse As Integer, ByVal nHeightEllipse As Integer) As IntPtr
     End Function
 
+    <DllImport("Gdi32.dll", EntryPoint:="DeleteObject")> _
+    Private Shared Function DeleteObject(ByVal hObject As IntPtr) As Boolean
+    End Function
+
     Private timer As New System.Timers.Timer
     Public Sub New(ByVal x As Integer, ByVal y As Integer)
         'Here is the code needed to make the form appear with rounded corners. 
@@ -18,7 +22,9 @@ Public Class frm3011SatSignal
         InitializeComponent()
         ' The size is read after InitializeComponent so the corners fit the final size, with a 15
         ' pixel corner ellipse.
-        Me.Region = Region.FromHrgn(CreateRoundRectRgn(0, 0, Me.Width, Me.Height, 15, 15))
+        Dim hRgn As IntPtr = CreateRoundRectRgn(0, 0, Me.Width, Me.Height, 15, 15)
+        Me.Region = Region.FromHrgn(hRgn)
+        DeleteObject(hRgn)
         ' StartPosition is Manual in the designer, so this location is used.
         Me.Location = New Point(x, y)
 
@@ -28,7 +34,7 @@ Public Class frm3011SatSignal
         timer.Interval = 6000
         timer.Enabled = True
         ' Option Compare Text makes this check case-insensitive.
-        If device.radio.radioType = "SAT" Then
+        If device.radio.radioType <> "SAT" Then
             LinkLabel1.Visible = False
             lblMessage.Text = "A weak signal strength has been detected." & vbCrLf
         Else
@@ -44,7 +50,9 @@ Public Class frm3011SatSignal
         ' closes right after the wizard returns.
         timer.Stop()
         timer.Enabled = False
-        SatWizard.ShowDialog()
+        SatWizard.ShowDialog(configTool.bhPort)
+        ' The wizard disposed its pages when it closed, so the next notice opens a new one.
+        SatWizard.Dispose()
         timer.Enabled = True
         timer.Start()
         CloseForm()
@@ -68,6 +76,11 @@ Public Class frm3011SatSignal
         tmr.Stop()
         tmr.Enabled = False
         CloseForm()
+    End Sub
+
+    Private Sub frm3011SatSignal_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+        timer.Stop()
+        timer.Dispose()
     End Sub
 
     Private Delegate Sub CloseFormCallback()

@@ -15,7 +15,7 @@ Public Class RadioAndFilesTests
     End Function
 
     <Fact>
-    Public Sub J23_WeakSignalOnAnRM3011ShowsTheNoticeAfterSixReadings()
+    Public Sub J23_WeakSignalOnAnRM3011ShowsTheNoticeAfterSixReadings_WhichOffersTheSatelliteWizard()
         Using unit As New SimulatedUnit(3, "RM3011 V1.00")
             Ui.Run(
                 Sub()
@@ -26,7 +26,22 @@ Public Class RadioAndFilesTests
                     main.myctlRSSIpanel.tmrAutoUpdate.Interval = 100
                     Ui.WaitUntil(Function() System.Windows.Forms.Application.OpenForms.OfType(Of frm3011SatSignal).Any(), 90)
                     Assert.Equal(System.Drawing.Color.Red, main.myctlRSSIpanel.barRSSI.BackColor)
-                    Assert.NotNull(System.Windows.Forms.Application.OpenForms.OfType(Of frm3011SatSignal).Single().Region)
+                    Dim notice = System.Windows.Forms.Application.OpenForms.OfType(Of frm3011SatSignal).Single()
+                    Assert.NotNull(notice.Region)
+                    Assert.False(main.myctlRSSIpanel.tmrAutoUpdate.Enabled)
+
+                    ' the notice offers the satellite wizard, which reads the signal on the unit's port
+                    Assert.True(notice.LinkLabel1.Visible)
+                    Dim signal As Decimal = -1
+                    Ui.WhenShown(Of SatWizard)(
+                        Sub(wizard)
+                            signal = wizard.SignalStrength
+                            wizard.btnCancel.PerformClick()
+                        End Sub, Function(wizard) wizard.SignalStrength <> 0)
+                    Ui.ClickLink(notice.LinkLabel1)
+                    Assert.Equal(5D, signal)
+                    Ui.WaitUntil(Function() notice.IsDisposed, 10)
+                    Assert.True(main.myctlRSSIpanel.tmrAutoUpdate.Enabled)
                 End Sub)
         End Using
     End Sub

@@ -1,6 +1,6 @@
-/* Stand-in for Gdi32's CreateRoundRectRgn (frm3011SatSignal), which Mono looks up as
-   libGdi32.so. Mono's Region.FromHrgn takes a libgdiplus region, so the rounded rectangle is
-   built as a libgdiplus path and returned as such a region. */
+/* Stand-in for Gdi32's CreateRoundRectRgn and DeleteObject (frm3011SatSignal), which Mono looks
+   up as libGdi32.so. Mono's Region.FromHrgn copies a libgdiplus region, so the rounded rectangle
+   is built as a libgdiplus path and returned as such a region, which DeleteObject then frees. */
 #include <dlfcn.h>
 #include <stddef.h>
 
@@ -28,4 +28,12 @@ void *CreateRoundRectRgn(int left, int top, int right, int bottom, int ew, int e
     region_path(path, &region);
     delete_path(path);
     return region;
+}
+
+int DeleteObject(void *region)
+{
+    void *lib = dlopen("libgdiplus.so.0", RTLD_NOW);
+    if (!lib || !region) return 0;
+    int (*delete_region)(void *) = (int (*)(void *))dlsym(lib, "GdipDeleteRegion");
+    return delete_region(region) == 0;
 }
