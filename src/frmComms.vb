@@ -201,7 +201,7 @@ Public Class frmComms
         'Loop through each supported port/baud combination to see if device is found.
         portsAndUnits = New List(Of PortUnit)
 
-        If validPortNames.Count >= 0 Then
+        If validPortNames.Count > 0 Then
 
 
             'Iterate through all active ports found and test them for valid baud rates and supported unit types.
@@ -341,10 +341,10 @@ Public Class frmComms
 
             ' frmAbort is detached first so the Select button does not also abort and close the
             ' form.
-            RemoveHandler btnButton.Click, AddressOf frmAbort : AddHandler btnButton.Click, AddressOf frmSelectAndQuit
+            RemoveHandler btnButton.Click, AddressOf frmAbort : RemoveHandler btnButton.Click, AddressOf frmSelectAndQuit : AddHandler btnButton.Click, AddressOf frmSelectAndQuit
 
 
-        Else
+        ElseIf validPortNames.Count > 0 Then
             'No units found. Edit Message. 
             If PortPreferences Is Nothing Then
                 lblDescription.Text = "No Supported units could be detected." & vbLf & vbCr & vbLf & vbCr & "Check that unit is connected and" & vbLf & vbCr & "turned on and Click 'Redo Detect'."

@@ -1,5 +1,5 @@
 ''' <summary>
-''' The program's start (configTool's Load) with no unit on any port, and Help ▸ About.
+''' The program's start (configTool's Load) with no serial port, and Help ▸ About.
 ''' </summary>
 Public Class StartTests
 
@@ -16,7 +16,7 @@ Public Class StartTests
                     Function(dialog) dialog.btnButton.Text = "Quit")
                 Dim main = Ui.StartProgram()
 
-                Assert.Contains("No Supported units", noUnitText)
+                Assert.Contains("No Serial Ports could be detected", noUnitText)
                 Assert.True(main.Visible)
                 Assert.Equal(0, CInt(globals.sPort))
                 Assert.False(main.tblLayoutLeft.Visible)
