@@ -221,11 +221,11 @@ Partial Public Class frm_APM_ChannelConfig
 
         If bIsAccumulator Then
             ' Or and And do not short-circuit, so every save call in this expression runs whatever
-            ' the earlier results are. A digital channel counts as saved when either part
-            ' succeeds.
-            saveAPMChannel = (saveDigitalAccumulatorChannelSetup() Or (lblAccHasChanged.Enabled And saveAccSetup))
+            ' the earlier results are. A digital channel counts as saved when the channel setup
+            ' succeeds and, if the accumulator setup changed, that save succeeds too.
+            saveAPMChannel = (saveDigitalAccumulatorChannelSetup() And ((Not lblAccHasChanged.Enabled) Or saveAccSetup))
         ElseIf bIsDigital = True Then
-            saveAPMChannel = (saveDigitalChannelSetup() Or (lblAccHasChanged.Enabled And saveAccSetup))
+            saveAPMChannel = (saveDigitalChannelSetup() And ((Not lblAccHasChanged.Enabled) Or saveAccSetup))
         ElseIf bIsAnalog Then
             ' An analog channel needs both scaling and setup to succeed. Both calls always run.
             saveAPMChannel = (saveChannelScaling() And saveAnalogChannelSetup())
