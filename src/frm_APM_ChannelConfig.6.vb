@@ -33,7 +33,7 @@ Partial Public Class frm_APM_ChannelConfig
 
         With txtEngineeringUnits
 
-            If .Text <> strEngUnits Then
+            If StrComp(.Text, strEngUnits, CompareMethod.Binary) <> 0 Then
                 ' Over 7 characters, strEngUnits and the mirrored labels keep the last accepted
                 ' value.
                 If .Text.Length > 7 Then
