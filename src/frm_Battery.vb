@@ -123,9 +123,9 @@ Public Class frm_Battery
         If device.BatteryInstallDate <> DateTime.MinValue Then
             dtInstallDate.Value = Convert.ToDateTime(device.BatteryInstallDate)
         Else
-            ' With no stored date, defaults to today; formatting and parsing back drops the time
+            ' With no stored date, defaults to today; taking the date part drops the time
             ' of day.
-            dtInstallDate.Value = Convert.ToDateTime(Format(Now, "MM/dd/yyyy"))
+            dtInstallDate.Value = Now.Date
         End If
         ' This must stay last because the spinner, combo and date assignments above all enable
         ' Save through their change handlers.
@@ -218,7 +218,7 @@ Public Class frm_Battery
             ' Get data
             Call device.GetData(configTool.bhPort, New bhCommand("bi", "", ""), Nothing, 4)
             device.apm.saveSettingsFileOnUnit()
-            Me.Close()
+            If Not acError Then Me.Close()
         End If
 
         If acError Or batError Then
@@ -244,11 +244,10 @@ Public Class frm_Battery
             End If
             Me.Refresh()
         End If
+        ' Cleared only when AF was not rejected, so a failed AF is resent on the next Save.
+        If Not acError Then ACChanged = False
         acError = False
         batError = False
-
-        ' Cleared even after a failure, so AF is resent only if a spinner changes again.
-        ACChanged = False
 
         configTool.tmrMain.Enabled = True
         configTool.bIsBusy = ""
@@ -264,7 +263,7 @@ Public Class frm_Battery
 
     Private Sub chkToday_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkToday.CheckedChanged
         If chkToday.Checked Then
-            dtInstallDate.Value = Convert.ToDateTime(Format(Now, "MM/dd/yyyy"))
+            dtInstallDate.Value = Now.Date
         End If
     End Sub
 
