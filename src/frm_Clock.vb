@@ -65,16 +65,17 @@ Public Class frm_Clock
     End Sub
 
     Private Sub cmdDone_Click(sender As System.Object, e As System.EventArgs) Handles cmdDone.Click
-        _clockChanged = False
         Dim response As MsgBoxResult = MsgBoxResult.No
         ' Save is enabled only after an edit, so only then is the user asked. Answering No keeps
         ' the dialog open.
         If cmdSave.Enabled = True Then
             response = MsgBox("Discard changes?", MsgBoxStyle.YesNo, "Discard changes?")
             If response = MsgBoxResult.Yes Then
+                _clockChanged = False
                 Me.Close()
             End If
         Else
+            _clockChanged = False
             Me.Close()
         End If
     End Sub
@@ -112,7 +113,7 @@ Public Class frm_Clock
                 Exit While
             End If
         End While
-        If device.hasUTCOffset = True Then
+        If allTestPassed AndAlso device.hasUTCOffset = True Then
             count = 0
             lblText.Text = "Updating unit UTC offset ..."
             Me.Refresh()
