@@ -33,6 +33,7 @@ Public Class frm_EventLog
             Dim r As MsgBoxResult = MsgBox("File has changed. Save changes?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question, "File Changed")
             If (r = MsgBoxResult.Yes) Then
                 FileSave()
+                e.Cancel = bFileModified
             End If
         End If
     End Sub
@@ -142,7 +143,7 @@ Public Class frm_EventLog
         End While
 
         ' If more lines exist, print another page.
-        If (line IsNot Nothing) Then
+        If (line IsNot Nothing AndAlso streamToPrint.Peek() >= 0) Then
             ' line holds the last line read. Nothing means the stream ended on this page.
             ev.HasMorePages = True
         Else
