@@ -69,8 +69,8 @@ Public Class frm_ICP_Battery
             '(((($param1 /1023) * 10) + 6) * 10) / 10
             rv = (((((rv / 1023) * 10) + 6) * 10) \ 1) / 10
             ' Reverse scaling truncated to one decimal: raw 512 gives 11.0048, shown as 11.0. Raw
-            ' values outside about 307–624 fall outside the 9–12 limits and setting Value throws.
-            Me.nmBatteryAlmLevel.Value = CDec(rv)
+            ' values outside about 307–624 fall outside the 9–12 limits and are shown at the nearest limit.
+            Me.nmBatteryAlmLevel.Value = Math.Min(Me.nmBatteryAlmLevel.Maximum, Math.Max(Me.nmBatteryAlmLevel.Minimum, CDec(rv)))
             Me.nmBatteryAlmLevel.BackColor = Color.White
 
             ' The local rv above hides the field, so Me. is needed to reach the field here.
@@ -147,8 +147,8 @@ Public Class frm_ICP_Battery
                     Me.txtPwrPersistence.BackColor = Color.White
                 Else
                     Me.errProvider.SetError(Me.txtPwrPersistence, "Valid values are 1 - " & UShort.MaxValue)
-                    Me.txtPwrPersistence.BackColor = Color.Red
                     Me.txtPwrPersistence.Text = 20
+                    Me.txtPwrPersistence.BackColor = Color.Red
                 End If
             End If
         End If
