@@ -80,7 +80,7 @@ Partial Public Class frm_ICP_ChannelConfig
         End Select
 
 
-        If cmbVoltageCard.Items.Count >= rv AndAlso cmbVoltageCard.Items.Count > 0 Then
+        If cmbVoltageCard.Items.Count > rv AndAlso cmbVoltageCard.Items.Count > 0 Then
             cmbVoltageCard.SelectedIndex = rv
         End If
 
@@ -412,7 +412,7 @@ Partial Public Class frm_ICP_ChannelConfig
 
         parameter = 0
         For i = 0 To byteArray.Length - 1
-            parameter = parameter + CByte((byteArray(i) << (4 * i)) And &HF)
+            parameter = parameter + (CInt(byteArray(i) And &HF) << (4 * i))
         Next
 
         Return parameter
@@ -431,7 +431,7 @@ Partial Public Class frm_ICP_ChannelConfig
 
         parameter = 0
         For i = 0 To byteArray.Length - 1
-            parameter = parameter + CByte((byteArray(i) << (4 * i)) And &HF)
+            parameter = parameter + (CInt(byteArray(i) And &HF) << (4 * i))
         Next
 
         Return parameter
