@@ -58,10 +58,10 @@ Partial Public Class frm_ICP_ChannelConfig
                     bvalid = False
                 End If
                 If Not bvalid Then
-                    txtAnaCheckTime.BackColor = Drawing.Color.Red
-                    errProvider.SetError(txtAnaCheckTime, "Valid values are 1 - " & UInt32.MaxValue)
                     ' A rejected entry is replaced with 30 in the box, and nothing is sent for it.
                     txtAnaCheckTime.Text = 30
+                    txtAnaCheckTime.BackColor = Drawing.Color.Red
+                    errProvider.SetError(txtAnaCheckTime, "Valid values are 1 - " & UInt32.MaxValue)
                 End If
             End If
         End If
@@ -107,10 +107,10 @@ Partial Public Class frm_ICP_ChannelConfig
                         Exit Sub
                     End If
                 End If
-                txtDigPersistence.BackColor = Drawing.Color.Red
-                errProvider.SetError(txtDigPersistence, "Valid values are 1 - " & UInt16.MaxValue)
                 ' The box is refilled with 60, but that value is not sent from here.
                 txtDigPersistence.Text = 60
+                txtDigPersistence.BackColor = Drawing.Color.Red
+                errProvider.SetError(txtDigPersistence, "Valid values are 1 - " & UInt16.MaxValue)
             End If
         End If
     End Sub
