@@ -123,6 +123,7 @@ Public Class frm_ICP_FlagsEnable
     ''' </summary>
     Private Sub chkListEnabledFlags_ItemCheck(ByVal sender As Object, ByVal e As System.Windows.Forms.ItemCheckEventArgs) Handles chkListEnabledFlags.ItemCheck
         bChanged = True
+        If Not bLoading Then suggestApply = True
     End Sub
 #End Region
 End Class
