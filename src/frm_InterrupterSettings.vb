@@ -111,7 +111,7 @@ Public Class frm_InterrupterSettings
             .nmIntAHStart.Value = curTZ.ToLocalTime(New Date(Now.Year, Now.Month, Now.Day, rv, 0, 0)).Hour
             .nmIntAHStart.BackColor = Color.White
 
-            .lblTimeZoneDescription.Text = "(" & curTZ.DaylightName & ")"
+            .lblTimeZoneDescription.Text = "(" & If(curTZ.IsDaylightSavingTime(Now), curTZ.DaylightName, curTZ.StandardName) & ")"
             rv = globals.device.icp.icpCommands.returnParmeterValueByOpcodeoffset(200, 20)
             .nmIntAHStop.Value = curTZ.ToLocalTime(New Date(Now.Year, Now.Month, Now.Day, rv, 0, 0)).Hour
             .nmIntAHStop.BackColor = Color.White
@@ -625,11 +625,11 @@ Public Class frm_InterrupterSettings
         rv = nmIOXDelay.Value \ 10
         device.icp.icpCommands.parameterConvertAndSend(200, 30, rv)
 
-        ' This re-reads only the interruption parameters. populate then redraws with bLoading set,
-        ' and the flag is cleared last so the markers reset by populate stay white.
+        ' This re-reads only the interruption parameters. The flag is cleared first so all of them
+        ' are requested, and populate then redraws with bLoading set so the markers it resets stay white.
+        bChanged = False
         requestInterruptionParameters()
         Me.populate()
-        bChanged = False
     End Sub
 
     ''' <summary>
@@ -670,7 +670,7 @@ Public Class frm_InterrupterSettings
         Dim bValid As Boolean = False
         If Not Me.bLoading Then
 
-            If (nmIOXDay.Value >= 0 Or nmIOXDay.Value <= 28) Then
+            If (nmIOXDay.Value >= 1 AndAlso nmIOXDay.Value <= 28) Then
                 Me.nmIOXDay.BackColor = Color.Yellow
                 Me.errProvider.SetError(Me.nmIOXDay, "")
                 Me.bChanged = True
@@ -706,11 +706,13 @@ Public Class frm_InterrupterSettings
 
     ''' <summary>
     ''' This handler and bntIntverifyNow_Click both handle btnIntverifyNow.Click, so one click sends
-    ''' command 200 and also re-reads the values.
+    ''' command 200 and also re-reads the values, redrawing them only when no edits are pending.
     ''' </summary>
     Private Sub btnIntverifyNow_Click(sender As Object, e As EventArgs) Handles btnIntverifyNow.Click
         requestInterruptionParameters()
-        Me.populate()
+        If Not bChanged Then
+            Me.populate()
+        End If
     End Sub
 
     Private Sub nmIOXHour_ValueChanged(sender As Object, e As EventArgs) Handles nmIOXHour.ValueChanged
