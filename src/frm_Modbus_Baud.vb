@@ -355,7 +355,7 @@ Public Class frm_Modbus_Baud
 
             Select Case mbCurProtocol
                 Case "M"
-                    cmbBaudRate.SelectedItem = "9600"
+                    cmbBaudRate.SelectedItem = 9600
                     lblMerc_Instrument.Visible = True
                     lblMerc_Instrument.Text = "Instrument Type"
                     txtUnitId.Visible = False
@@ -386,8 +386,8 @@ Public Class frm_Modbus_Baud
 
             If mbCurProtocol = "R" Then
                 cmbParity.SelectedItem = "N"
-                cmbDataBits.SelectedItem = "8"
-                cmbStopBits.SelectedItem = "1"
+                cmbDataBits.SelectedItem = CByte(8)
+                cmbStopBits.SelectedItem = CByte(1)
             End If
 
         End If
@@ -480,7 +480,7 @@ Public Class frm_Modbus_Baud
                 MsgBox("Mercury Instrument type is invalid")
                 Return False
             End If
-        ElseIf Val(txtUnitId.Text) < 0 Or Val(txtUnitId.Text) > 255 Then
+        ElseIf Val(txtUnitId.Text) < 1 Or Val(txtUnitId.Text) > 255 Then
             MsgBox("Unit Id should be 1-255")
             Return False
         Else
@@ -538,6 +538,9 @@ Public Class frm_Modbus_Baud
         ' and the first character of each other item. For example, 9600 baud, 8 data bits, 1 stop
         ' bit and a delay of 2 give "mx 9600 p 8 1 i 2", where p and i are the first characters of
         ' the parity and interface items.
+        If cmbBaudRate.SelectedItem Is Nothing OrElse cmbParity.SelectedItem Is Nothing OrElse cmbDataBits.SelectedItem Is Nothing OrElse cmbStopBits.SelectedItem Is Nothing OrElse cmbInterfaceType.SelectedItem Is Nothing Then
+            Return False
+        End If
         baud &= cmbBaudRate.SelectedItem.ToString.Trim.Split(" ").GetValue(0).ToString
         baud &= " " & cmbParity.SelectedItem.ToString.Trim.Split(" ").GetValue(0).ToString.Substring(0, 1)
         baud &= " " & cmbDataBits.SelectedItem.ToString.Trim.Split(" ").GetValue(0).ToString.Substring(0, 1)
@@ -626,7 +629,7 @@ Public Class frm_Modbus_Baud
 
         Dim curInterfaceType As String = cmbInterfaceType.SelectedItem.trim.split(" ").GetValue(0).ToString.Substring(0, 1)
         ' Only the first character of the key is compared, the same character saveBaud sends.
-        If Not mbInterfaceType.Equals(curInterfaceType) Then cmdSave.Enabled = True
+        If mbInterfaceType Is Nothing OrElse Not mbInterfaceType.Equals(curInterfaceType) Then cmdSave.Enabled = True
 
     End Sub
 
