@@ -131,6 +131,7 @@ Public Class frm_OrbTransmitTime
                     End If
                 Else
                     txtTransmitInterval.Text = "Unknown"
+                    chkInterval.Checked = False
                     nmMeasureHour.Value = 12
                 End If
 
