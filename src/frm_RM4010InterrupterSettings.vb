@@ -187,6 +187,10 @@ Public Class frm_RM4010InterrupterSettings
             cboxModeHasChanged = False
 
             set_startstop_datetimes_for_mode(device.APMInterrupterMode)
+            dateStartHasChanged = False
+            dateStopHasChanged = False
+            timeStartHasChanged = False
+            timeStopHasChanged = False
 
             ' Assigning a value outside the spinner range of 0.1 to 999 raises
             ' ArgumentOutOfRangeException.
@@ -343,8 +347,8 @@ Public Class frm_RM4010InterrupterSettings
             bAllSuccess = False
 
             If cboxMode.SelectedIndex = 2 Then      ''In Start/Stop Mode the date has to be before the stop date
-                Dim formattedStartDate As DateTime = DateTime.Parse(dateStartDate.Value.Date.ToString("MM/dd/yyyy") + " " + dateTimeStartTime.Value.TimeOfDay.ToString())
-                Dim formattedEndDate As Date = DateTime.Parse(dateEndDate.Value.Date.ToString("MM/dd/yyyy") + " " + dateTimeStopTime.Value.TimeOfDay.ToString())
+                Dim formattedStartDate As DateTime = DateTime.Parse(dateStartDate.Value.Date.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) + " " + dateTimeStartTime.Value.TimeOfDay.ToString(), System.Globalization.CultureInfo.InvariantCulture)
+                Dim formattedEndDate As Date = DateTime.Parse(dateEndDate.Value.Date.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) + " " + dateTimeStopTime.Value.TimeOfDay.ToString(), System.Globalization.CultureInfo.InvariantCulture)
 
                 If formattedStartDate <= formattedEndDate Then
                     bAllSuccess = True
@@ -405,8 +409,8 @@ Public Class frm_RM4010InterrupterSettings
             bAllSuccess = False
 
             If cboxMode.SelectedIndex = 2 Then      ''In Start/Stop Mode the date has to be before the stop date
-                Dim formattedStartDate As DateTime = DateTime.Parse(dateStartDate.Value.Date.ToString("MM/dd/yyyy") + " " + dateTimeStartTime.Value.TimeOfDay.ToString())
-                Dim formattedEndDate As Date = DateTime.Parse(dateEndDate.Value.Date.ToString("MM/dd/yyyy") + " " + dateTimeStopTime.Value.TimeOfDay.ToString())
+                Dim formattedStartDate As DateTime = DateTime.Parse(dateStartDate.Value.Date.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) + " " + dateTimeStartTime.Value.TimeOfDay.ToString(), System.Globalization.CultureInfo.InvariantCulture)
+                Dim formattedEndDate As Date = DateTime.Parse(dateEndDate.Value.Date.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) + " " + dateTimeStopTime.Value.TimeOfDay.ToString(), System.Globalization.CultureInfo.InvariantCulture)
 
                 If formattedStartDate <= formattedEndDate Then
                     bAllSuccess = True
@@ -579,7 +583,7 @@ Public Class frm_RM4010InterrupterSettings
             End If
         End If
 
-        If bAllSuccess Then
+        If bAllSuccess AndAlso Me.BackColor <> Color.Red Then
             lblText.Text = ""
             btnClose.Enabled = True
             btnVerify.Enabled = True
@@ -752,9 +756,9 @@ Public Class frm_RM4010InterrupterSettings
                     dateTimeStopTime.Value = dateTimeStartTime.Value.AddMinutes(1)
                     CheckDates = False
                 Else
-                    sFormattedStartDate = dateStartDate.Value.Date.ToString("MM/dd/yyyy") + " " + dateTimeStartTime.Value.TimeOfDay.ToString()
-                    sFormattedEndDate = dateEndDate.Value.Date.ToString("MM/dd/yyyy") + " " + dateTimeStopTime.Value.TimeOfDay.ToString()
-                    If DateTime.Parse(sFormattedStartDate) > DateTime.Parse(sFormattedEndDate) Then
+                    sFormattedStartDate = dateStartDate.Value.Date.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) + " " + dateTimeStartTime.Value.TimeOfDay.ToString()
+                    sFormattedEndDate = dateEndDate.Value.Date.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) + " " + dateTimeStopTime.Value.TimeOfDay.ToString()
+                    If DateTime.Parse(sFormattedStartDate, System.Globalization.CultureInfo.InvariantCulture) > DateTime.Parse(sFormattedEndDate, System.Globalization.CultureInfo.InvariantCulture) Then
                         MessageBox.Show("Start date/time must be earlier than Stop date/time in Start/Stop Mode. Stop date will be modified.", "Invalid date/time", MessageBoxButtons.OK)
                         dateEndDate.Value = dateStartDate.Value.AddDays(1)
                         CheckDates = False
@@ -931,7 +935,7 @@ Public Class frm_RM4010InterrupterSettings
             si = stat.IndexOf(" ")
             ' The flag is the single character after the first space in the reply to "cc 1". A "1"
             ' there means channel 1 is active.
-            If stat.Substring(si + 1, 1) = "1" Then          ''Check if channel 1 is active
+            If stat.Length > si + 1 AndAlso stat.Substring(si + 1, 1) = "1" Then          ''Check if channel 1 is active
                 bchangedcboxmode = cboxMode.SelectedIndex
                 stat = device.doTxRx(configTool.bhPort, "i0 3")              ''set to continuous mode
                 ' Changing the index runs cboxMode_SelectedIndexChanged. That handler resets the
@@ -1000,6 +1004,7 @@ Public Class frm_RM4010InterrupterSettings
                     System.Threading.Thread.Sleep(300)
 
                 Else
+                    cboxMode.SelectedIndex = bchangedcboxmode
                     MessageBox.Show("Interruption cannot be set to continuous mode for verification process.", "Unable to Set Interruption", MessageBoxButtons.OK)
                 End If
             Else
