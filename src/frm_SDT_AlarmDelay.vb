@@ -64,7 +64,8 @@ Public Class frm_SDT_AlarmDelay
 
     Private Sub cmdAccept_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSave.Click
         'Validate user input
-        If IsNumeric(txtAlarmDelay.Text) = True And Val(txtAlarmDelay.Text) >= 0 And Val(txtAlarmDelay.Text) <= maxval Then
+        Dim delay As Integer
+        If Integer.TryParse(txtAlarmDelay.Text, delay) = True AndAlso delay >= 0 AndAlso delay <= maxval Then
             'Set text colors and fonts
             lblText.ForeColor = Color.Black
             lblText.Font = New Font(Me.Font, FontStyle.Regular)
@@ -79,7 +80,7 @@ Public Class frm_SDT_AlarmDelay
         End If
 
         ' An unchanged value closes the form without writing to the device.
-        If Val(txtAlarmDelay.Text) = globals.device.modbus.AlarmDelay Then
+        If delay = globals.device.modbus.AlarmDelay Then
             Me.Close()
             Exit Sub
         End If
@@ -100,7 +101,7 @@ Public Class frm_SDT_AlarmDelay
         ' Repaints the status text before saveAlarmDelay runs, since the write holds the UI
         ' thread.
         Me.Refresh()
-        If globals.device.modbus.saveAlarmDelay(configTool.bhPort, CInt(Val(txtAlarmDelay.Text))) = False Then
+        If globals.device.modbus.saveAlarmDelay(configTool.bhPort, delay) = False Then
             'Write failed, set fonts and formats and exit sub
             cmdSave.Visible = False
             cmdDone.Visible = True
