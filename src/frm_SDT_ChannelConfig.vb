@@ -695,6 +695,9 @@ Public Class frm_SDT_ChannelConfig
                 End If
             End If
 
+        Else
+            nmChannel.Value = thisChannel + 1
+            AddHandler nmChannel.ValueChanged, AddressOf nmChannel_ValueChanged
         End If
     End Sub
     Private Sub txtUnitAddress_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtUnitAddress.TextChanged
