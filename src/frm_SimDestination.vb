@@ -129,11 +129,14 @@ Public Class frm_SimDestination
 
     Private Sub cboSims_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboSims.SelectedIndexChanged
 
-        ' Reads the key as a number and compares it with the list position, so keys must be
-        ' numeric.
-        If CDbl(device.radio.GSMReportDestination) <> cboSims.SelectedIndex Then
-            btnSaveSim.Enabled = True
-        End If
+        ' Looks up the key of the selected text and compares it with the device value.
+        Dim sKey As String = ""
+        For Each simDest As KeyValuePair(Of String, String) In device.simDestinations
+            If simDest.Value = cboSims.SelectedItem Then
+                sKey = simDest.Key
+            End If
+        Next
+        btnSaveSim.Enabled = (sKey <> device.radio.GSMReportDestination)
 
     End Sub
 
