@@ -167,7 +167,7 @@ Public Class frm_TransmitTime
         End If
 
         Dim index As Byte = 0
-        If Not device.hasCaptureTime Then
+        If Not device.hasCaptureTime OrElse Not saveSuccess Then
             index = 4
         Else
 
@@ -210,12 +210,20 @@ Public Class frm_TransmitTime
         If (saveSuccess) Then
             If saveSuccess AndAlso device.apm.saveSettingsFileOnUnit Then
                 saveSuccess = 1
+                ' The dialog closes only on success; on failure it stays open, red, with only Close
+                ' shown.
+                Me.Close()
             Else
                 saveSuccess = 0
+                cmdSave.Visible = False
+                cmdDone.Visible = True
+                cmdDone.Text = "Close"
+                lblText.ForeColor = Color.Black
+                Me.BackColor = Color.Red
+                lblText.Font = New Font(Me.Font, FontStyle.Bold)
+                lblText.Text = "Could not save settings file on the unit.  "
+                Me.Refresh()
             End If
-            ' The dialog closes only on success; on failure it stays open, red, with only Close
-            ' shown.
-            Me.Close()
         End If
         configTool.bIsBusy = ""
 
