@@ -3,7 +3,7 @@
 ''' </summary>
 Module globals
 
-    Public Declare Function GetTickCount Lib "kernel32" () As Long
+    Public Declare Function GetTickCount Lib "kernel32" () As UInteger
     Public Const YES_DO_AF_COMMAND_FOR_RM3012 As Boolean = False
 #Region "galbeno constants"
 
