@@ -373,7 +373,7 @@ Public Class icpCommandMatrix
                     Dim msg As String
                     ' The message shows the stored response and the offered value side by side, so
                     ' the user can compare them before deciding.
-                    msg = "Opcode/Offset " & opcode & "/" & offset & " [" & pieceOfcommand.response & "] should be " & pieceOfcommand.response.GetType.Name & ". " & vbCrLf & _
+                    msg = "Opcode/Offset " & opcode & "/" & offset & " [" & pieceOfcommand.response & "] should be " & If(pieceOfcommand.response Is Nothing, "(not yet read)", pieceOfcommand.response.GetType.Name) & ". " & vbCrLf & _
                     "You are attempting to send " & parameter.GetType.Name & " [" & parameter & "] " & vbCrLf & _
                     "Do you want to continue?      !!!!!!!!!!!!!!!!!!!!!!!!!!"
                     Dim result As MsgBoxResult
