@@ -781,9 +781,9 @@ Module orbGlobals
         Dim sizeOfSource As Integer = Marshal.SizeOf(sourceVal)
         Dim nMax As Object
         ' nMax is the all-ones value for the input's size, used only when clearing: a Byte gives 2
-        ' ^ 8 - 1 = 255 and a Short gives 65535. The ^ operator always yields a Double, so nMax is
-        ' a Double.
-        nMax = (2 ^ (8 * sizeOfSource)) - 1
+        ' ^ 8 - 1 = 255 and a Short gives 65535. The ^ operator yields a Double, so nMax is a
+        ' Double, except for an 8-byte input, where the all-ones value is -1 as a Long.
+        If sizeOfSource = 8 Then nMax = -1L Else nMax = (2 ^ (8 * sizeOfSource)) - 1
         If zeroindexed = False Then whichBit -= 1
 
         If shouldbeOn Then
@@ -796,7 +796,7 @@ Module orbGlobals
             ' Clearing ANDs with every bit except the target one. Example: setBit(1, False,
             ' CByte(5)) gives mask 255 - 1 = 254 and returns 5 And 254 = 4. As with setting, the
             ' result comes back as a Long.
-            sourceVal = sourceVal And (nMax - 2 ^ whichBit)
+            sourceVal = sourceVal And (nMax - (1L << whichBit))
         End If
 
         setBit = sourceVal
