@@ -8,7 +8,7 @@ Public Class ctlChannelSingle4AM
     Public thisChannel As Integer
 
    
-    Private Sub ctlChannels4AM_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub ctlChannelSingle4AM_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
 
         Me.BackColor = CONTROL_COLOR
         populate()

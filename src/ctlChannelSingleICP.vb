@@ -19,7 +19,7 @@ Public Class ctlChannelSingleICP
 
     End Sub
 
-    Private Sub ctlChannels4AM_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub ctlChannelSingleICP_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.BackColor = CONTROL_COLOR
     End Sub
 

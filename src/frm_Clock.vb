@@ -9,7 +9,7 @@ Public Class frm_Clock
     ''' <summary>
     ''' The main and RSSI timers stay off while this dialog is open. FormClosed turns them back on.
     ''' </summary>
-    Private Sub frm_frm_Clock_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load
+    Private Sub frm_Clock_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load
         configTool.tmrMain.Enabled = False
         configTool.myctlRSSIpanel.tmrAutoUpdate.Enabled = False
         device.ReadTime(configTool.bhPort)

@@ -19,7 +19,7 @@ Public Class frm_EventLog
     Dim printfont As Font
     Dim streamToPrint As StreamReader
 
-    Private Sub frm_SDT_AlarmDelay_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frm_EventLog_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Read the device log name again at load, so the name current when the window is shown is
         ' used rather than the one at construction.
         strFileName = globals.device.LogFileName

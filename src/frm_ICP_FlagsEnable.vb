@@ -16,7 +16,7 @@ Public Class frm_ICP_FlagsEnable
 
 #Region "Methods"
 
-    Private Sub frm_OrbTransmitTime_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub frm_ICP_FlagsEnable_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         configTool.tmrMain.Enabled = False
         bLoading = True
         Me.BackColor = System.Drawing.Color.White

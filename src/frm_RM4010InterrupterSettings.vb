@@ -58,7 +58,7 @@ Public Class frm_RM4010InterrupterSettings
     ''' <summary>
     ''' tmrMain is turned back on at every close, including the discard path.
     ''' </summary>
-    Private Sub frm_RM4010errupterSettings_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub frm_RM4010InterrupterSettings_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
         ''disable updating values when form is closing
         tmrUpdateValues.Enabled = False

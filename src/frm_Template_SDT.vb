@@ -2,7 +2,7 @@ Public Class frm_Template_SDT
 
     Dim bIsChanged As Boolean = False
 
-    Private Sub frm_SDT_Templaye_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frm_Template_SDT_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
     End Sub
 

@@ -6,13 +6,13 @@ Public Class frm_TransmitTime
 
     End Sub
 
-    Private Sub frm_SDT_TransmitTime_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frm_TransmitTime_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' Stop both timers and set the busy marker so nothing else polls the port while this
         ' dialog is talking to the unit.
         configTool.tmrMain.Enabled = False
         configTool.myctlRSSIpanel.tmrAutoUpdate.Enabled = False
-        configTool.bIsBusy = "frm_TransmitTime::frm_SDT_TransmitTime_Load"
+        configTool.bIsBusy = "frm_TransmitTime::frm_TransmitTime_Load"
 
         Me.BackColor = Color.White
 
