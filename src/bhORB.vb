@@ -418,10 +418,6 @@ Public Class bhOrb
 #End Region
 
     ''' <summary>
-    ''' Raised on a SerialPort worker thread, not the UI thread. Events raised from here need Invoke
-    ''' before they touch controls.
-    ''' </summary>
-    ''' <summary>
     ''' Hands waiting bytes to DataReceived where the port raises no such event (Mono).
     ''' </summary>
     Private Sub tmrPort_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles tmrPort.Tick
@@ -432,6 +428,10 @@ Public Class bhOrb
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Raised on a SerialPort worker thread, not the UI thread. Events raised from here need Invoke
+    ''' before they touch controls.
+    ''' </summary>
     Public Sub DataReceived(ByVal sender As Object, ByVal e As System.IO.Ports.SerialDataReceivedEventArgs) Handles orbPort.DataReceived
 
         Dim mystr As String = ""
