@@ -158,7 +158,7 @@ Partial Public Class frm_ICP_ChannelConfig
 
     End Function
 
-    Private Sub lnkCOunter1_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkCounter1.LinkClicked
+    Private Sub lnkCounter1_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkCounter1.LinkClicked
         If Not bLoading Then
             Dim resp As Object = getNewCounterValue()
             ' -1 means no value was given, so nothing is sent and the link colour is left as it
@@ -197,7 +197,7 @@ Partial Public Class frm_ICP_ChannelConfig
         End If
     End Sub
 
-    Private Sub lnkCOUnter3_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkCounter3.LinkClicked
+    Private Sub lnkCounter3_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkCounter3.LinkClicked
         If Not bLoading Then
             Dim resp As Object = getNewCounterValue()
             If resp <> -1 Then

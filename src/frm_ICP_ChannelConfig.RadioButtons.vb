@@ -60,18 +60,18 @@ Partial Public Class frm_ICP_ChannelConfig
         End If
     End Sub
     '##############################################################################
-    Private Sub txtAlarmACC1_TextChanged_1(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtAlarmACC1.TextChanged
+    Private Sub txtAlarmACC1_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtAlarmACC1.TextChanged
         ' An alarm text edit only marks its box as changed; nothing is sent from these handlers.
         If bLoading = False Then
             txtAlarmACC1.BackColor = Color.Yellow
         End If
     End Sub
-    Private Sub txtAlarmACC2_TextChanged_1(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtAlarmACC2.TextChanged
+    Private Sub txtAlarmACC2_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtAlarmACC2.TextChanged
         If bLoading = False Then
             txtAlarmACC2.BackColor = Color.Yellow
         End If
     End Sub
-    Private Sub txtAlarmACC3_TextChanged_1(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtAlarmACC3.TextChanged
+    Private Sub txtAlarmACC3_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtAlarmACC3.TextChanged
         If bLoading = False Then
             txtAlarmACC3.BackColor = Color.Yellow
         End If
