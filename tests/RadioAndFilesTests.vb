@@ -153,8 +153,6 @@ Public Class RadioAndFilesTests
                     main.mnuSaveTemplate.PerformClick()
                     Assert.StartsWith("RM4010, SAT, 37", File.ReadLines(template).First())
 
-                    ' a unit switch leaves the last signal panel polling; it is stopped when the test ends
-                    Dim panels As New List(Of ctlRSSIpanel) From {main.myctlRSSIpanel}
                     Ui.WhenFindDevicesListsPick("COM4")
                     main.mnuSerialPort.PerformClick()
                     Assert.Equal("06:00:00 1440", Ui.UnitHolds(main, "rt"))
@@ -165,8 +163,6 @@ Public Class RadioAndFilesTests
                     ' what the unit measures is not set by the template's copy of the first unit's readings
                     Assert.Equal(reading, Ui.UnitHolds(main, "gi 1"))
 
-                    ' loading the template built new panels; those are the ones the next switch leaves
-                    panels.Add(main.myctlRSSIpanel)
                     Ui.WhenFindDevicesListsPick("COM5")
                     main.mnuSerialPort.PerformClick()
                     Dim refusal As String = Nothing
@@ -192,7 +188,6 @@ Public Class RadioAndFilesTests
                     main.mnuLoadTemplate.PerformClick()
                     Assert.Contains("not compatible", refusal)
                     Assert.Equal("06:00:00 1440", Ui.UnitHolds(main, "rt"))
-                    panels.ForEach(Sub(p) p.EndUpdates())
                 End Sub)
         End Using
     End Sub

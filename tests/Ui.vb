@@ -98,6 +98,9 @@ Public NotInheritable Class Ui
         ' shared state starts afresh, as in a new process
         configTool.bIsBusy = ""
         globals.bAbort = False
+        For Each table In {MainForm.tblLayoutLeft, MainForm.tblLayoutRight}
+            AddHandler table.ControlAdded, Sub(sender, e) shownPanels.Add(e.Control)
+        Next
         MainForm.Show()
         Return MainForm
     End Function
@@ -141,18 +144,24 @@ Public NotInheritable Class Ui
             Function(dialog) dialog.btnButton.Text = "Select")
     End Sub
 
+    ''' <summary>Every panel the last run showed, those a unit switch took out too: they go on polling.</summary>
+    Private Shared ReadOnly shownPanels As New List(Of Control)
+
     ''' <summary>
-    ''' Lets the last run go, as its closing does (without ending the test's UI loop): its timers
-    ''' stop polling, its ports close and the other windows close.
+    ''' Lets the last run go, as its closing does (without ending the test's UI loop): the other
+    ''' windows close, its timers stop polling and its ports close.
     ''' </summary>
     Public Shared Sub StopProgram()
         Dim last = UniversalConfigTool.My.MyProject.Forms.configTool
-        StopTimers(last)
-        If last.bhPort IsNot Nothing AndAlso last.bhPort.portOpen Then last.bhPort.portOpen = False
-        If last.bhOrbPort IsNot Nothing AndAlso last.bhOrbPort.portOpen Then last.bhOrbPort.portOpen = False
+        ' the other windows first, as closing one can start a panel's polling again
         For Each other In System.Windows.Forms.Application.OpenForms.Cast(Of Form)().Where(Function(f) f IsNot last).ToList()
             other.Close()
         Next
+        StopTimers(last)
+        shownPanels.ForEach(AddressOf StopTimers)
+        shownPanels.Clear()
+        If last.bhPort IsNot Nothing AndAlso last.bhPort.portOpen Then last.bhPort.portOpen = False
+        If last.bhOrbPort IsNot Nothing AndAlso last.bhOrbPort.portOpen Then last.bhOrbPort.portOpen = False
     End Sub
 
     ''' <summary>Stops the timers of a control and of every control in it (its panels poll the unit).</summary>
