@@ -15,7 +15,7 @@ Public Class ctlRM4010Information
     End Sub
 
     Sub populate()
-        Dim i, j As Integer
+        Dim i, j, k As Integer
 
         With Me
             .txtEnabled.Text = IIf(device.APMInterrupterEnabled, "Yes", "No ")
@@ -26,10 +26,10 @@ Public Class ctlRM4010Information
             .txtOnTime.Text = device.APMInterrupterOnTime.ToString("###0.0", System.Globalization.CultureInfo.InvariantCulture)
 
             i = device.APMInterrupterStartDate.IndexOf(" ")
-            ' j comes from the start time; the stop time is cut at its own colon position.
-            ' Substring(0, j + 3) keeps the text through two
-            ' characters after the first colon, e.g. "14:30:00" gives j = 2 and "14:30".
+            ' j is the start time's first colon and k the stop time's. Substring(0, j + 3) keeps
+            ' the text through two characters after it, e.g. "14:30:00" gives j = 2 and "14:30".
             j = device.APMInterrupterStartTime.IndexOf(":")
+            k = device.APMInterrupterStopTime.IndexOf(":")
             If device.APMInterrupterMode = 2 Then   'Start/Stop
                 ' An index below 1 means no space, or one at position 0; the whole date string is
                 ' then shown. Otherwise only the text before the first space is kept.
@@ -41,9 +41,9 @@ Public Class ctlRM4010Information
 
                 i = device.APMInterrupterStopDate.IndexOf(" ")
                 If i < 1 Then
-                    .txtStopDate.Text = device.APMInterrupterStopDate & " " & device.APMInterrupterStopTime.Substring(0, device.APMInterrupterStopTime.IndexOf(":") + 3)
+                    .txtStopDate.Text = device.APMInterrupterStopDate & " " & device.APMInterrupterStopTime.Substring(0, k + 3)
                 Else
-                    .txtStopDate.Text = device.APMInterrupterStopDate.Substring(0, i) & " " & device.APMInterrupterStopTime.Substring(0, device.APMInterrupterStopTime.IndexOf(":") + 3)
+                    .txtStopDate.Text = device.APMInterrupterStopDate.Substring(0, i) & " " & device.APMInterrupterStopTime.Substring(0, k + 3)
                 End If
 
                 .lblStartDate.Text = "Start Date/Time"
@@ -53,7 +53,7 @@ Public Class ctlRM4010Information
 
             ElseIf device.APMInterrupterMode = 1 Then     'Daily
                 .txtStartDate.Text = device.APMInterrupterStartTime.Substring(0, j + 3)
-                .txtStopDate.Text = device.APMInterrupterStopTime.Substring(0, device.APMInterrupterStopTime.IndexOf(":") + 3)
+                .txtStopDate.Text = device.APMInterrupterStopTime.Substring(0, k + 3)
 
                 .lblStartDate.Text = "Start Time"
                 .lblStopDate.Text = "Stop Time"
