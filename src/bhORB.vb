@@ -474,11 +474,11 @@ Public Class bhOrb
         End If
 
         If TheOrbInputBuffer.Length > 3 Then
-            ' The frame length is little-endian in bytes 2 and 3 and counts the whole frame. For
-            ' example, bytes 16 and 1 give 16 + 256 = 272.
-            Dim i As Integer = Asc(TheOrbInputBuffer.Chars(2)) + (Asc(TheOrbInputBuffer.Chars(3)) << 8)
+            Dim i As Integer
 
             While (TheOrbInputBuffer.Length > 0)
+                ' The frame length is little-endian in bytes 2 and 3 and counts the whole frame.
+                ' For example, bytes 16 and 1 give 16 + 256 = 272. Fewer bytes keep the last one.
                 If TheOrbInputBuffer.Length > 3 Then
                     i = Asc(TheOrbInputBuffer.Chars(2)) + (Asc(TheOrbInputBuffer.Chars(3)) << 8)
                 End If
