@@ -26,14 +26,7 @@ Public Class frm_SimDestination
         ' afterwards.
         Me.Refresh()
 
-        Dim sDestination As String = ""
-
-        ' Reverse lookup from display text to key; with duplicate texts the last key wins.
-        For Each simDest As KeyValuePair(Of String, String) In device.simDestinations
-            If simDest.Value = cboSims.SelectedItem Then
-                sDestination = simDest.Key
-            End If
-        Next
+        Dim sDestination As String = selectedDestinationKey()
 
         If Not String.IsNullOrEmpty(sDestination) Then
 
@@ -129,15 +122,22 @@ Public Class frm_SimDestination
 
     Private Sub cboSims_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboSims.SelectedIndexChanged
 
-        ' Looks up the key of the selected text and compares it with the device value.
-        Dim sKey As String = ""
-        For Each simDest As KeyValuePair(Of String, String) In device.simDestinations
-            If simDest.Value = cboSims.SelectedItem Then
-                sKey = simDest.Key
-            End If
-        Next
-        btnSaveSim.Enabled = (sKey <> device.radio.GSMReportDestination)
+        btnSaveSim.Enabled = (selectedDestinationKey() <> device.radio.GSMReportDestination)
 
     End Sub
+
+    ''' <summary>
+    ''' Reverse lookup from the selected display text to its key; with duplicate texts the last key
+    ''' wins, and no match gives "".
+    ''' </summary>
+    Private Function selectedDestinationKey() As String
+        Dim sDestination As String = ""
+        For Each simDest As KeyValuePair(Of String, String) In device.simDestinations
+            If simDest.Value = cboSims.SelectedItem Then
+                sDestination = simDest.Key
+            End If
+        Next
+        Return sDestination
+    End Function
 
 End Class
