@@ -347,8 +347,8 @@ Public Class frm_RM4010InterrupterSettings
             bAllSuccess = False
 
             If cboxMode.SelectedIndex = 2 Then      ''In Start/Stop Mode the date has to be before the stop date
-                Dim formattedStartDate As DateTime = DateTime.Parse(dateStartDate.Value.Date.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) + " " + dateTimeStartTime.Value.TimeOfDay.ToString(), System.Globalization.CultureInfo.InvariantCulture)
-                Dim formattedEndDate As Date = DateTime.Parse(dateEndDate.Value.Date.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) + " " + dateTimeStopTime.Value.TimeOfDay.ToString(), System.Globalization.CultureInfo.InvariantCulture)
+                Dim formattedStartDate As DateTime = dateStartDate.Value.Date + dateTimeStartTime.Value.TimeOfDay
+                Dim formattedEndDate As Date = dateEndDate.Value.Date + dateTimeStopTime.Value.TimeOfDay
 
                 If formattedStartDate <= formattedEndDate Then
                     bAllSuccess = True
@@ -409,8 +409,8 @@ Public Class frm_RM4010InterrupterSettings
             bAllSuccess = False
 
             If cboxMode.SelectedIndex = 2 Then      ''In Start/Stop Mode the date has to be before the stop date
-                Dim formattedStartDate As DateTime = DateTime.Parse(dateStartDate.Value.Date.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) + " " + dateTimeStartTime.Value.TimeOfDay.ToString(), System.Globalization.CultureInfo.InvariantCulture)
-                Dim formattedEndDate As Date = DateTime.Parse(dateEndDate.Value.Date.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) + " " + dateTimeStopTime.Value.TimeOfDay.ToString(), System.Globalization.CultureInfo.InvariantCulture)
+                Dim formattedStartDate As DateTime = dateStartDate.Value.Date + dateTimeStartTime.Value.TimeOfDay
+                Dim formattedEndDate As Date = dateEndDate.Value.Date + dateTimeStopTime.Value.TimeOfDay
 
                 If formattedStartDate <= formattedEndDate Then
                     bAllSuccess = True
@@ -700,7 +700,6 @@ Public Class frm_RM4010InterrupterSettings
         Dim isDaily, isStartStop As Boolean
         'ready to be sent, CheckDates = True
         Dim CheckDates As Boolean = True
-        Dim sFormattedStartDate, sFormattedEndDate As String
 
         'Only check if mode is either Daily (index=1) or Start/Stop (index = 2)
         isDaily = cboxMode.SelectedIndex.Equals(1)
@@ -756,9 +755,7 @@ Public Class frm_RM4010InterrupterSettings
                     dateTimeStopTime.Value = dateTimeStartTime.Value.AddMinutes(1)
                     CheckDates = False
                 Else
-                    sFormattedStartDate = dateStartDate.Value.Date.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) + " " + dateTimeStartTime.Value.TimeOfDay.ToString()
-                    sFormattedEndDate = dateEndDate.Value.Date.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) + " " + dateTimeStopTime.Value.TimeOfDay.ToString()
-                    If DateTime.Parse(sFormattedStartDate, System.Globalization.CultureInfo.InvariantCulture) > DateTime.Parse(sFormattedEndDate, System.Globalization.CultureInfo.InvariantCulture) Then
+                    If dateStartDate.Value.Date + dateTimeStartTime.Value.TimeOfDay > dateEndDate.Value.Date + dateTimeStopTime.Value.TimeOfDay Then
                         MessageBox.Show("Start date/time must be earlier than Stop date/time in Start/Stop Mode. Stop date will be modified.", "Invalid date/time", MessageBoxButtons.OK)
                         dateEndDate.Value = dateStartDate.Value.AddDays(1)
                         CheckDates = False
