@@ -146,20 +146,13 @@ Public Class frm_TransmitTime
         Next
 
         If Not saveSuccess Then
-            cmdSave.Visible = False
-            cmdDone.Visible = True
-            cmdDone.Text = "Close"
-            lblText.ForeColor = Color.Black
-            Me.BackColor = Color.Red
-            lblText.Font = New Font(Me.Font, FontStyle.Bold)
             ' The low-battery or weak-signal wording is used when battery volts read below 10 or
             ' the colour returned for the RSSI is not Lime.
             If Val(device.BatteryVolts) < 10 Or device.radio.RSSIcolor(Val(device.radio.RSSI)) <> Color.Lime Then
-                lblText.Text = "Could not save Report time information due to errors possibly from low battery or low signal strength.  "
+                showSaveFailure("Could not save Report time information due to errors possibly from low battery or low signal strength.  ")
             Else
-                lblText.Text = "Could not save Report time information.  "
+                showSaveFailure("Could not save Report time information.  ")
             End If
-            Me.Refresh()
         Else
             For i = 0 To device.CommandList.Count - 1
                 If device.CommandList.Item(i).code.Contains("rt") Then device.GetData(configTool.bhPort, device.CommandList.Item(i), Nothing, 4)
@@ -192,14 +185,7 @@ Public Class frm_TransmitTime
             End While
 
             If Not saveSuccess Then
-                cmdSave.Visible = False
-                cmdDone.Visible = True
-                cmdDone.Text = "Close"
-                lblText.ForeColor = Color.Black
-                Me.BackColor = Color.Red
-                lblText.Font = New Font(Me.Font, FontStyle.Bold)
-                lblText.Text = "Could not save capture time information.  "
-                Me.Refresh()
+                showSaveFailure("Could not save capture time information.  ")
             Else
                 For i = 0 To device.CommandList.Count - 1
                     If device.CommandList.Item(i).code.Contains("ct") Then device.GetData(configTool.bhPort, device.CommandList.Item(i), Nothing, 4)
@@ -215,18 +201,23 @@ Public Class frm_TransmitTime
                 Me.Close()
             Else
                 saveSuccess = 0
-                cmdSave.Visible = False
-                cmdDone.Visible = True
-                cmdDone.Text = "Close"
-                lblText.ForeColor = Color.Black
-                Me.BackColor = Color.Red
-                lblText.Font = New Font(Me.Font, FontStyle.Bold)
-                lblText.Text = "Could not save settings file on the unit.  "
-                Me.Refresh()
+                showSaveFailure("Could not save settings file on the unit.  ")
             End If
         End If
         configTool.bIsBusy = ""
 
+    End Sub
+
+    ''' <summary>A failed save turns the form red and offers only Close.</summary>
+    Private Sub showSaveFailure(ByVal message As String)
+        cmdSave.Visible = False
+        cmdDone.Visible = True
+        cmdDone.Text = "Close"
+        lblText.ForeColor = Color.Black
+        Me.BackColor = Color.Red
+        lblText.Font = New Font(Me.Font, FontStyle.Bold)
+        lblText.Text = message
+        Me.Refresh()
     End Sub
 
     Private Sub dtReportTime_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtReportTime.ValueChanged
