@@ -36,7 +36,6 @@ Public Class PortandBaudPref
         ReadPrefs()
 
         chkListPorts.CheckOnClick = True
-        AddHandler chkListPorts.ItemCheck, AddressOf CheckListItemCheck
 
     End Sub
 

@@ -51,12 +51,20 @@ Public Class OptionsAndLogTests
                     Assert.EndsWith("on COM4", main.Text)
                     panel.EndUpdates()
 
+                    ' ticking Select All loads the detected ports once, every row then ticked
+                    Dim detections = 0, detectedOnTick = 0, allTicked = False
                     Ui.WhenShown(Of PortandBaudPref)(
                         Sub(dialog)
+                            AddHandler dialog.grpPort.TextChanged, Sub() If dialog.grpPort.Text = "Detecting Ports..." Then detections += 1
+                            dialog.chkListPorts.SetItemChecked(0, True)
+                            detectedOnTick = detections
+                            allTicked = dialog.chkListPorts.CheckedItems.Count = dialog.chkListPorts.Items.Count
                             dialog.btnRemove.PerformClick()
                             dialog.btnCancel.PerformClick()
                         End Sub)
                     main.PortUnitSelectionPreferencesToolStripMenuItem.PerformClick()
+                    Assert.Equal(1, detectedOnTick)
+                    Assert.True(allTicked)
                     Assert.False(File.Exists(prefsFile))
                     configTool.PortPreferences = Nothing
                 End Sub)
