@@ -322,9 +322,10 @@ Partial Public Class frm_APM_ChannelConfig
                 If p.Text.Trim.Length = 0 Then
                     bValid = False
                 End If
-            ElseIf bDoColors Then
+            Else
                 p.BackColor = Color.Red
                 strErrorText = "Must be numeric"
+                bValid = False
             End If
             ' This sets the final colour for the sender and overrides any per-branch colour: red
             ' when invalid, lime when valid, white when colouring is off.

@@ -253,7 +253,7 @@ Public Class SettingsTests
             Ui.Run(
                 Sub()
                     Dim main = Ui.StartOnSavedPort(3)
-                    Dim refusal As String = Nothing
+                    Dim refusal As String = Nothing, shown As String = Nothing
                     Ui.WhenShown(Of frm_APM_ChannelConfig)(
                         Sub(f)
                             Ui.WhenMessageBox(
@@ -262,10 +262,15 @@ Public Class SettingsTests
                                     box.Close()
                                 End Sub)
                             f.txtDebounce.Text = "abc"
+                            ' Save refuses it too; the change is then discarded
                             f.cmdSave.PerformClick()
+                            shown = f.lblText.Text
+                            Ui.WhenMessageBox(Sub(box) Ui.Press(box, "Yes"))
+                            f.cmdDone.PerformClick()
                         End Sub)
                     main.myctlChannelsAPM(4).cmdChannel.PerformClick()
                     Assert.Equal("The Debounce Filter value must be a number.", refusal)
+                    Assert.Equal("Must be numeric", shown)
                     Assert.Equal("5 1 90 300 60", Ui.UnitHolds(main, "cc 5"))
 
                     Ui.WhenShown(Of frm_APM_ChannelConfig)(
