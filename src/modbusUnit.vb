@@ -464,7 +464,7 @@ Public Class modbusUnit
                                 ' Compare says. Only the trimmed reply is looked up, and the
                                 ' setter upper-cases the stored code.
                                 If Me.modbusProtocols.Contains(resp.Trim) Then
-                                    setProtocol = resp
+                                    setProtocol = resp.Trim
                                     cmd.response = resp
                                     cmd.setting = resp
                                     Exit Do
