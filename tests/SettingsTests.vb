@@ -21,7 +21,7 @@ Public Class SettingsTests
                             f.dtControllerClock.Value = Date.Today.AddHours(7).AddMinutes(8)
                             f.nmTimeZone.Value = -5
                             f.cmdSave.PerformClick()
-                        End Sub)
+                        End Sub, Function(f) f.tmrClockUpdate.Enabled) ' its Load, which reads the unit's clock, is over
                     main.mnuClock.PerformClick()
                     Assert.StartsWith("07:08", Ui.UnitHolds(main, "st"))
                     Assert.Equal("-5", Ui.UnitHolds(main, "uo"))
@@ -399,7 +399,11 @@ Public Class SettingsTests
     End Sub
     <Fact>
     Public Sub AWriteTheUnitRefusesIsRetriedAndReportedFailed()
+        ' only this run's writes count: a class run again after a hang appends to the same log
+        Dim sent = Function() IO.File.ReadAllLines("unit-COM3.log").Count(Function(l) l = "> ma 90000")
+        Dim sentBefore As Integer
         Using unit As New SimulatedUnit(3, "SDT16-SAT V2.20")
+            sentBefore = sent()
             Ui.Run(
                 Sub()
                     Dim main = Ui.StartOnSavedPort(3)
@@ -408,6 +412,6 @@ Public Class SettingsTests
                     Assert.Equal("45", Ui.UnitHolds(main, "ma"))
                 End Sub)
         End Using
-        Assert.Equal(4, IO.File.ReadAllLines("unit-COM3.log").Count(Function(l) l = "> ma 90000"))
+        Assert.Equal(4, sent() - sentBefore)
     End Sub
 End Class
